@@ -20,7 +20,7 @@ Public Class RuleForm
             ' S_ALL always draws three lines, and a fourth only when part 3 is not empty. With the
             ' 27 + 300 picture box and a 13 pixel font, four lines give 332 + 4 * 14 = 388.
             newHeight += 3 * (My.Settings.font.Height + 1)
-            If thisQP.returnLearnText(3) <> "" Then newHeight += My.Settings.font.Height + 1  ' We have four lines of text to display
+            If thisQP.QuizText(3, False) <> "" Then newHeight += My.Settings.font.Height + 1  ' We have four lines of text to display
         Else
             newHeight += My.Settings.font.Height + 1
         End If
@@ -48,14 +48,14 @@ Public Class RuleForm
         ' clipped or extra space is left.
         Select Case thisQP.LearnText
             Case "S_ALL"
-                graphic.DrawString(stringHash.item(thisQP.returnLearnText(0)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
+                graphic.DrawString(stringHash.item(thisQP.QuizText(0, False)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
                 y += My.Settings.font.Height + 1
-                graphic.DrawString(stringHash.item(thisQP.returnLearnText(1)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
+                graphic.DrawString(stringHash.item(thisQP.QuizText(1, False)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
                 y += My.Settings.font.Height + 1
-                graphic.DrawString(stringHash.item(thisQP.returnLearnText(2)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
+                graphic.DrawString(stringHash.item(thisQP.QuizText(2, False)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
                 y += My.Settings.font.Height + 1
-                If thisQP.returnLearnText(3) <> "" Then
-                    graphic.DrawString(stringHash.item(thisQP.returnLearnText(3)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
+                If thisQP.QuizText(3, False) <> "" Then
+                    graphic.DrawString(stringHash.item(thisQP.QuizText(3, False)), My.Settings.font, System.Drawing.Brushes.Black, 5, y)
                 End If
             Case Else
                 Dim message As String
@@ -167,7 +167,7 @@ Public Class RuleForm
             End Select
             ' A flashing light is drawn in yellow only while its current state is on. In the off
             ' state the picture underneath shows through.
-            If Not l.enabled Then Continue For
+            If Not l.isLit(1) Then Continue For
             graphic.FillEllipse(System.Drawing.Brushes.Yellow, lightX, lightY, 12, 12)
 
             ' The timer is started only once an image has a flashing light, so rules with only

@@ -99,10 +99,10 @@ Public Class ThumbnailClass
                     gfx.FillEllipse(Brushes.Green, x, y, 5, 5)
                 Case 4003
                     gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)
-                ' Types 4004 to 4011 are drawn only while light(0) is true, and painting any of
+                ' Types 4004 to 4011 are drawn only while light.isLit(0) is true, and painting any of
                 ' them starts the main form's timer.
                 Case 4004 To 4011
-                    If light(0) Then
+                    If light.isLit(0) Then
                         gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)
                     End If
                     mainForm.enable_timer()
