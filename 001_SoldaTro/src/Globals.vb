@@ -16,8 +16,8 @@ Module Globals
     Public Const fdQuestions As String = "questions.nd"
     Public Const fdInstallationData As String = "id.nd"
 
-    Public Const pathImages As String = "bitmaps\"
-    Public Const pathSounds As String = "sounds\"
+    Public Const pathImages As String = "bitmaps/"
+    Public Const pathSounds As String = "sounds/"
 
     Public stringHash As New Hashtable
     Public imageHash As New Hashtable
@@ -78,7 +78,7 @@ Module Globals
 
     Public Const DebugString As String = "~debug"
 
-    Private Declare Auto Function PlaySound Lib "winmm.dll" (ByRef lpszSoundName As String, ByVal hModule As Integer, _
+    Private Declare Auto Function PlaySound Lib "winmm.dll" (ByVal lpszSoundName As String, ByVal hModule As Integer, _
     ByVal dwFlags As Integer) As Integer
     Private Const SND_FILENAME As Integer = &H20000
 

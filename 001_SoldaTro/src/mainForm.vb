@@ -331,13 +331,13 @@ Public Class mainForm
                 If parts(0) = "I" Then
                     ' the next bit is just the id of an image
                     img = imageHash(parts(1))
-                    bmpFileName = "bitmaps\" & stringHash(img.getBitmap())
+                    bmpFileName = "bitmaps/" & stringHash(img.getBitmap())
                     bmpFileCRC = crc.calculateFileCRC(bmpFileName)
                     VerifyCRC(bmpFileCRC, parts(2), bmpFileName)
                 ElseIf parts(0) = "S" Then
                     ' the next bit is just the id of a sound
                     snd = soundHash(parts(1))
-                    wavFileName = "sounds\" & snd.getWavFile()
+                    wavFileName = "sounds/" & snd.getWavFile()
                     wavFileCRC = crc.calculateFileCRC(wavFileName)
                     DPRINT("Verifying sound file " & wavFileName)
                     VerifyCRC(wavFileCRC, parts(2), wavFileName)
@@ -878,7 +878,7 @@ Public Class mainForm
             ' complete, except dayshape questions (2000 to 2100), which always show it.
             If Quiz = False Or (Quiz And QList(Qindex).complete) Or (id >= 2000 And id <= 2100) Then
                 ' load the bitmap and make it ghosted
-                Dim filename As String = "bitmaps\" & stringHash(image.getBitmap())
+                Dim filename As String = "bitmaps/" & stringHash(image.getBitmap())
                 displayBitmap = New Bitmap(filename)
                 ' White pixels become transparent, so the background colour chosen above shows
                 ' through the bitmap.
@@ -1333,7 +1333,7 @@ Public Class mainForm
         Dim qp As QuestionPartClass = QList(Qindex).CurrentQuestionPart
         Dim s As String = qp.SoundFileId
         Dim snd As SoundClass = soundHash(s)
-        Dim path As String = "sounds\" & snd.getWavFile()
+        Dim path As String = "sounds/" & snd.getWavFile()
 
         DPRINT("Sound: " & s & "(" & path & ")")
 

@@ -27,8 +27,8 @@ Module Globals
     Public Const fdInstallationData As String = "id.nd"
 
     ' Relative locations of picture and sound directories
-    Public Const pathImages As String = "bitmaps\"
-    Public Const pathSounds As String = "sounds\"
+    Public Const pathImages As String = "bitmaps/"
+    Public Const pathSounds As String = "sounds/"
 
     Public Const LIGHT_WHITE As Integer = 4000
     Public Const LIGHT_RED As Integer = 4001

@@ -105,7 +105,7 @@ Public Class mainForm
                     AndAlso imageHash.Contains(qpart.image) _
                     AndAlso img.getBitmap() <> "" Then
 
-                caption = "bitmaps\" & stringHash(img.getBitmap())
+                caption = "bitmaps/" & stringHash(img.getBitmap())
                 url = caption
             End If
 
@@ -397,7 +397,7 @@ Public Class mainForm
                 ' Verify this bitmap's crc
                 If splitrow(0) = "I" Then
                     img = imageHash.Item(splitrow(1))
-                    bmpname = "bitmaps\" & stringHash(img.getBitmap())
+                    bmpname = "bitmaps/" & stringHash(img.getBitmap())
                     bmpcrc = crc.calculateFileCRC(bmpname)
                     VerifyCRC(bmpcrc, splitrow(2), bmpname)
                 ElseIf splitrow(0) = "S" Then
