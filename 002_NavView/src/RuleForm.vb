@@ -171,8 +171,8 @@ Public Class RuleForm
             graphic.FillEllipse(System.Drawing.Brushes.Yellow, lightX, lightY, 12, 12)
 
             ' The timer is started only once an image has a flashing light, so rules with only
-            ' steady lights do no timed redraws.
-            Timer1.Enabled = True
+            ' steady lights do no timed redraws, and only while Options' Animate lights is set.
+            Timer1.Enabled = My.Settings.animateLights
         Next
 
     End Sub

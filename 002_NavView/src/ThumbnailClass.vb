@@ -100,7 +100,7 @@ Public Class ThumbnailClass
                 Case 4003
                     gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)
                 ' Types 4004 to 4011 are drawn only while light.isLit(0) is true, and painting any of
-                ' them starts the main form's timer.
+                ' them starts the main form's timer while Animate lights is set.
                 Case 4004 To 4011
                     If light.isLit(0) Then
                         gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)

@@ -611,7 +611,7 @@ Public Class mainForm
 
 
     Public Sub enable_timer()
-        Timer.Enabled = True
+        Timer.Enabled = My.Settings.animateLights
     End Sub
 
     Private Sub AboutToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem1.Click
