@@ -803,9 +803,9 @@ Public Class mainForm
             ' randomize the questions
             gen = New Random()
             For i = 0 To Qindex - 1
-                ' Random.Next's upper bound is exclusive, so r runs from i to Qindex-2. At the
-                ' last slot min equals max, and Next returns i.
-                r = gen.Next(i, Qindex - 1)
+                ' Random.Next's upper bound is exclusive, so r runs from i to Qindex-1 and every
+                ' question, the last one too, can land in any slot.
+                r = gen.Next(i, Qindex)
                 q = QList(i)
                 QList(i) = QList(r)
                 QList(r) = q

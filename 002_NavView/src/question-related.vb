@@ -110,7 +110,7 @@ Public Class LightClass
                 lit(index) = True
 
             Case LIGHT_YELLOW_120
-                lit(index) = Not (isLit())
+                lit(index) = Not (isLit(index))
                 clockTick = True
 
             Case LIGHT_YELLOW_60
