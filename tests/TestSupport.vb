@@ -1,0 +1,57 @@
+Imports System.Reflection
+
+Friend Module TestSupport
+    Private Const Members As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    ' Calls a form's private handler or routine, as the program's own events do.
+    Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Try
+            Return target.GetType().GetMethod(name, Members).Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    Public Function PrivateField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Members).GetValue(target)
+    End Function
+
+    ' The programs read their data from the folder they start in: the tests start where the build put it.
+    Public Sub StartInOutputFolder()
+        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+    End Sub
+
+    ' Runs a built program as a user does, in its own process, and waits for it to end.
+    Public Sub RunProgram(ByVal exe As String, ByVal folder As String, ByVal argument As String)
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """ " & argument)
+        info.WorkingDirectory = folder
+        info.UseShellExecute = False
+        Using p As Process = Process.Start(info)
+            Assert.True(p.WaitForExit(60000), exe & " " & argument & " did not end")
+        End Using
+    End Sub
+
+    ' Answers a modal dialog that the code under test is about to show: once it is open, the action
+    ' runs on it (from the dialog's own message loop) and closes it.
+    Public Function WhenShown(Of T As Form)(ByVal action As Action(Of T)) As Timer
+        Dim poll As New Timer With {.Interval = 50}
+        AddHandler poll.Tick, Sub()
+                                  Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                  If shown IsNot Nothing Then
+                                      poll.Stop()
+                                      action(shown)
+                                  End If
+                              End Sub
+        poll.Start()
+        Return poll
+    End Function
+
+    Public Function LightsLit(ByVal lit As Func(Of Boolean), ByVal tick As Action, ByVal ticks As Integer) As String
+        Dim pattern As New Text.StringBuilder
+        For i As Integer = 1 To ticks
+            tick()
+            pattern.Append(If(lit(), "1", "0"))
+        Next
+        Return pattern.ToString()
+    End Function
+End Module
