@@ -100,7 +100,7 @@ Namespace Global.NavView.Tests
 
         <Fact>
         Public Sub Options_OkSavesTheRuleSetChoice_ResetRestoresDefaults()
-            My.Settings.Reset()
+            StartWithNoSavedSettings(My.Settings)
             Try
                 Dim options As New Options
                 options.Show()
@@ -112,6 +112,7 @@ Namespace Global.NavView.Tests
                 Assert.False(My.Settings.displayInlandRules)
                 Assert.True(My.Settings.displayInternationalRules)
                 Assert.False(My.Settings.animateLights)
+                Assert.Equal(Color.Navy, My.Settings.nightColor)
 
                 options = New Options
                 options.Show()

@@ -184,7 +184,7 @@ Namespace Global.SoldaTro.Tests
 
         <Fact>
         Public Sub Options_OkSaves_CancelReloads_ResetRestoresDefaults()
-            My.Settings.Reset()
+            StartWithNoSavedSettings(My.Settings)
             Try
                 Dim options As New Options
                 options.Show()
@@ -194,6 +194,8 @@ Namespace Global.SoldaTro.Tests
                 My.Settings.Reload()
                 Assert.False(My.Settings.errorBeep)
                 Assert.False(My.Settings.displayType)
+                Assert.Equal(Color.Navy, My.Settings.nightColor)
+                Assert.Equal(Color.Gray, My.Settings.fogColor)
 
                 options = New Options
                 options.Show()

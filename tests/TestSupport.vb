@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 Friend Module TestSupport
-    Private Const Members As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+    Private Const Members As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static
 
     ' Calls a form's private handler or routine, as the program's own events do.
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
@@ -19,6 +19,15 @@ Friend Module TestSupport
     ' The programs read their data from the folder they start in: the tests start where the build put it.
     Public Sub StartInOutputFolder()
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+    End Sub
+
+    ' As at a first start: no settings saved yet, so each one has its default. Mono's settings
+    ' provider, once used, keeps the folder of the file it saves to in userLocalPath.
+    Public Sub StartWithNoSavedSettings(ByVal settings As Configuration.ApplicationSettingsBase)
+        settings.Reset()
+        Dim provider As Object = PrivateField(settings.Providers.Cast(Of Configuration.SettingsProvider)().First(), "impl")
+        File.Delete(Path.Combine(CStr(PrivateField(provider, "userLocalPath")), "user.config"))
+        settings.Reload()
     End Sub
 
     ' Runs a built program as a user does, in its own process, and waits for it to end.

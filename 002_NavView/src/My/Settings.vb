@@ -1,0 +1,13 @@
+Namespace My
+
+    Partial Friend NotInheritable Class MySettings
+
+        ' Mono saves a colour that was only read from its default value as an empty value, so it
+        ' comes back empty at the next start. Setting the colour again before a save keeps it.
+        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            Me.nightColor = Me.nightColor
+        End Sub
+
+    End Class
+
+End Namespace
