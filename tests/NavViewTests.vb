@@ -56,18 +56,14 @@ Namespace Global.NavView.Tests
 
         <Fact>
         Public Sub CommandLine_InstallWritesIdNd_UninstallRemovesIt()
-            Dim folder As String = Path.Combine(Path.GetTempPath(), "navview-install-" & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(folder)
-            Dim idFile As String = Path.Combine(folder, "id.nd")
-            Try
-                RunProgram("NavView.exe", folder, "/install")
-                Assert.StartsWith("date=", File.ReadAllText(idFile))
+            InNewFolder(Sub(folder)
+                            Dim idFile As String = Path.Combine(folder, "id.nd")
+                            RunProgram("NavView.exe", folder, "/install")
+                            Assert.StartsWith("date=", File.ReadAllText(idFile))
 
-                RunProgram("NavView.exe", folder, "/uninstall")
-                Assert.False(File.Exists(idFile))
-            Finally
-                Directory.Delete(folder, True)
-            End Try
+                            RunProgram("NavView.exe", folder, "/uninstall")
+                            Assert.False(File.Exists(idFile))
+                        End Sub)
         End Sub
 
         <Fact>

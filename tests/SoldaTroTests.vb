@@ -55,22 +55,18 @@ Namespace Global.SoldaTro.Tests
 
         <Fact>
         Public Sub CommandLine_InstallWritesIdNdOnce_UninstallRemovesIt()
-            Dim folder As String = Path.Combine(Path.GetTempPath(), "soldatro-install-" & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(folder)
-            Dim idFile As String = Path.Combine(folder, "id.nd")
-            Try
-                RunProgram("SoldaTro.exe", folder, "/install")
-                Assert.StartsWith("date=", File.ReadAllText(idFile))
+            InNewFolder(Sub(folder)
+                            Dim idFile As String = Path.Combine(folder, "id.nd")
+                            RunProgram("SoldaTro.exe", folder, "/install")
+                            Assert.StartsWith("date=", File.ReadAllText(idFile))
 
-                File.AppendAllText(idFile, "name=Jane Doe" & vbLf)
-                RunProgram("SoldaTro.exe", folder, "/install")
-                Assert.Contains("name=Jane Doe", File.ReadAllText(idFile))
+                            File.AppendAllText(idFile, "name=Jane Doe" & vbLf)
+                            RunProgram("SoldaTro.exe", folder, "/install")
+                            Assert.Contains("name=Jane Doe", File.ReadAllText(idFile))
 
-                RunProgram("SoldaTro.exe", folder, "/uninstall")
-                Assert.False(File.Exists(idFile))
-            Finally
-                Directory.Delete(folder, True)
-            End Try
+                            RunProgram("SoldaTro.exe", folder, "/uninstall")
+                            Assert.False(File.Exists(idFile))
+                        End Sub)
         End Sub
 
         <Fact>

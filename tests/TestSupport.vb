@@ -30,6 +30,17 @@ Friend Module TestSupport
         settings.Reload()
     End Sub
 
+    ' Runs a test in a new empty folder, which is removed afterwards.
+    Public Sub InNewFolder(ByVal test As Action(Of String))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "navrules-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            test(folder)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     ' Runs a built program as a user does, in its own process, and waits for it to end.
     Public Sub RunProgram(ByVal exe As String, ByVal folder As String, ByVal argument As String)
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """ " & argument)
