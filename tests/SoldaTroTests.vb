@@ -45,7 +45,7 @@ Namespace Global.SoldaTro.Tests
         Public Sub Start_LoadsAndVerifiesEveryDataFile()
             NewMainForm()
 
-            Assert.Equal(63, stringHash.Count)
+            Assert.Equal(64, stringHash.Count)
             Assert.Equal(14, imageHash.Count)
             Assert.Equal(4, soundHash.Count)
             Assert.Equal(18, qpHash.Count)
@@ -131,6 +131,22 @@ Namespace Global.SoldaTro.Tests
             Assert.False(form.button_PlaySound.Enabled)
 
             Assert.Equal(questionHash.Values.Cast(Of QuestionClass)().Select(Function(q) q.id).OrderBy(Function(id) id), Session(form, 4, False, False))
+
+            ' A part with no image, which qp.nd allows, shows its text and draws no lights.
+            qpHash.Add("QP3005", New QuestionPartClass("QP3005::SND_SHORT:S_MANEUVER:T_STARBOARD:Q_MANEUVER:A_STARBOARD:A_PORT_PASSING:A_OVERTAKING:A_DOUBT:1:4"))
+            questionHash.Add("3005", New QuestionClass("3005:True:False:False:False:::QP3005"))
+            Try
+                Assert.Equal({3000, 3005, 3010, 3020, 3110}, Session(form, 2, False, False, inland:=True))
+                Click(form, "button_Next")
+                Assert.Equal(Text("T_STARBOARD"), form.Label1.Text)
+                Assert.False(form.Timer.Enabled)
+                Using canvas As New Bitmap(form.PictureBox.Width, form.PictureBox.Height), g As Graphics = Graphics.FromImage(canvas)
+                    CallPrivate(form, "PictureBox_Paint", form.PictureBox, New PaintEventArgs(g, New Rectangle(Point.Empty, canvas.Size)))
+                End Using
+            Finally
+                qpHash.Remove("QP3005")
+                questionHash.Remove("3005")
+            End Try
         End Sub
 
         <Fact>
@@ -176,6 +192,22 @@ Namespace Global.SoldaTro.Tests
             Assert.Equal({2000}, Ids(form))
             Assert.True(form.button_A.Enabled)
             Assert.Equal(Text("Q_DAYSHAPE"), form.textStatusLabel.Text)
+
+            ' With the end warning on, No at the last question keeps the quiz there, with no results.
+            My.Settings.endWarning = True
+            Session(form, 3, True, False)
+            Click(form, "button_Next", 3)
+            Dim resultsShown As Boolean = False
+            Dim resultsPoll As Timer = WhenShown(Of QuizResults)(Sub(dialog)
+                                                                     resultsShown = True
+                                                                     dialog.DialogResult = DialogResult.Cancel
+                                                                 End Sub)
+            WhenAsked("No")
+            Click(form, "button_Next")
+            resultsPoll.Stop()
+            Assert.False(resultsShown)
+            Assert.Equal({2000, 2010, 2020, 2030}, Ids(form))
+            Assert.True(form.button_A.Enabled)
         End Sub
 
         <Fact>

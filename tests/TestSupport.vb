@@ -54,9 +54,47 @@ Friend Module TestSupport
     ' Answers a modal dialog that the code under test is about to show: once it is open, the action
     ' runs on it (from the dialog's own message loop) and closes it.
     Public Function WhenShown(Of T As Form)(ByVal action As Action(Of T)) As Timer
+        Return WhenOpen(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(), Sub(shown) action(CType(shown, T)))
+    End Function
+
+    ' Answers the message box that the code under test is about to show with its button of that text.
+    Public Function WhenAsked(ByVal answer As String) As Timer
+        Return WhenOpen(AddressOf OpenMessageBox, Sub(box) box.Controls.OfType(Of Button)().First(Function(b) b.Text = answer).PerformClick())
+    End Function
+
+    Private Class MessageBoxLeft
+        Inherits Exception
+    End Class
+
+    ' Runs code that ends the program (End) once its message box is answered: the message box is
+    ' left by an exception instead, so End is never reached, and its text is returned.
+    Public Function MessageBeforeEnd(ByVal code As Action) As String
+        Dim box As Form = Nothing
+        Dim poll As Timer = WhenOpen(AddressOf OpenMessageBox, Sub(shown)
+                                                                    box = shown
+                                                                    Throw New MessageBoxLeft
+                                                                End Sub)
+        Try
+            code()
+        Catch ex As MessageBoxLeft
+            box.Close()
+            Application.DoEvents()
+            Return CStr(PrivateField(box, "msgbox_text"))
+        Finally
+            poll.Stop()
+        End Try
+        Return Nothing
+    End Function
+
+    ' Under Mono a message box is a form of the type MessageBoxForm.
+    Private Function OpenMessageBox() As Form
+        Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+    End Function
+
+    Private Function WhenOpen(ByVal find As Func(Of Form), ByVal action As Action(Of Form)) As Timer
         Dim poll As New Timer With {.Interval = 50}
         AddHandler poll.Tick, Sub()
-                                  Dim shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                  Dim shown As Form = find()
                                   If shown IsNot Nothing Then
                                       poll.Stop()
                                       action(shown)

@@ -66,7 +66,7 @@ Module crc
         Dim crcval As Integer
         Dim ba() As Byte
 
-        Dim infile As New FileStream(strFile, FileMode.Open)
+        Dim infile As New FileStream(strFile, FileMode.Open, FileAccess.Read)
         ReDim ba(infile.Length - 1)
         infile.Read(ba, 0, infile.Length)
 

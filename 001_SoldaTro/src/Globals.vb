@@ -91,7 +91,7 @@ Module Globals
         Return (erro <> 0)
     End Function
 
-    Public Declare Function MessageBeep Lib "user32" (ByVal wType As Long) As Long
+    Public Declare Function MessageBeep Lib "user32" (ByVal wType As Integer) As Integer
 
     Public Const MB_ICONASTERISK As Long = &H40&
     Public Const MB_ICONEXCLAMATION As Long = &H30&

@@ -53,9 +53,10 @@ Public Class mainForm
     End Sub
 
     ''' <summary>
-    ''' This only handles ResizeEnd, so it runs after a drag resize or when Load calls it directly.
+    ''' This handles ResizeEnd and Resize, so it runs after a drag resize, when the window is
+    ''' maximized or restored, and when Load calls it directly.
     ''' </summary>
-    Private Sub mainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
+    Private Sub mainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd, MyBase.Resize
         Dim x As Integer
         Dim y As Integer
         Dim w As Integer
@@ -346,6 +347,7 @@ Public Class mainForm
                     End
                 End If
             Loop
+            crcStream.Close()
         Else
             MsgBox("File crc.ndDoes Not Exist")
             End
@@ -376,55 +378,55 @@ Public Class mainForm
                 End If
 
                 ' verify each of the fields in qp records
-                If parts(1) <> "" And imageHash(parts(1) = "") Then
+                If parts(1) <> "" And imageHash(parts(1)) Is Nothing Then
                     DPRINT("QP " & parts(0) & ": invalid image " & parts(1))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(2) <> "" And soundHash(parts(2) = "") Then
+                If parts(2) <> "" And soundHash(parts(2)) Is Nothing Then
                     DPRINT("QP " & parts(0) & ": invalid sound " & parts(2))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If stringHash(parts(3) = "") Then
+                If stringHash(parts(3)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid learn caption " & parts(3))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If stringHash(parts(4) = "") Then
+                If stringHash(parts(4)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid learn text " & parts(4))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(5) <> "" And stringHash(parts(5) = "") Then
+                If parts(5) <> "" And stringHash(parts(5)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid quiz caption " & parts(5))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(6) <> "" And stringHash(parts(6) = "") Then
+                If parts(6) <> "" And stringHash(parts(6)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid quiz choice A " & parts(6))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(7) <> "" And stringHash(parts(7) = "") Then
+                If parts(7) <> "" And stringHash(parts(7)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid quiz choice B " & parts(7))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(8) <> "" And stringHash(parts(8) = "") Then
+                If parts(8) <> "" And stringHash(parts(8)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid quiz choice C " & parts(8))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(9) <> "" And stringHash(parts(9) = "") Then
+                If parts(9) <> "" And stringHash(parts(9)) = "" Then
                     DPRINT("QP " & parts(0) & ": invalid quiz choice D " & parts(9))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
@@ -696,6 +698,7 @@ Public Class mainForm
         End If
 
         DisplayRules = False
+        Timer.Enabled = False
 
         ' Reset everything to known starting state
         Qindex = 0
@@ -977,15 +980,18 @@ Public Class mainForm
         ' every 250 ms, as set in the designer.
         Timer.Enabled = False
         Dim i As Integer
-        For i = 0 To image.numLights - 1
-            Dim light As LightClass = image.getLight(i)
+        ' A part with no image, which qp.nd allows, has no lights.
+        If image IsNot Nothing Then
+            For i = 0 To image.numLights - 1
+                Dim light As LightClass = image.getLight(i)
 
-            Select Case light.type
-                Case 4004, 4005, 4006, 4007, 4008, 4009, 4010, 4011
-                    Timer.Enabled = True
-                    Exit For
-            End Select
-        Next
+                Select Case light.type
+                    Case 4004, 4005, 4006, 4007, 4008, 4009, 4010, 4011
+                        Timer.Enabled = True
+                        Exit For
+                End Select
+            Next
+        End If
 
         If qp.SoundFileId = "" Then
             button_PlaySound.Enabled = False
@@ -1042,9 +1048,9 @@ Public Class mainForm
             EndIt = msg = Windows.Forms.DialogResult.Yes
         End If
 
-        ' In a quiz, reportResults returns True when the results dialog restarted with the missed
-        ' questions. The session ends only when it did not.
-        If Quiz Then
+        ' When a quiz is to end, reportResults returns True when the results dialog restarted with
+        ' the missed questions. The session ends only when it did not.
+        If Quiz And EndIt Then
             EndIt = Not reportResults()
         End If
 
@@ -1082,6 +1088,10 @@ Public Class mainForm
             If QList(Qindex).inland Then
                 g.DrawString("Inland Rule", My.Settings.font, Brushes.Black, 1, ypos)
             End If
+        End If
+
+        If image Is Nothing Then
+            Return
         End If
 
         Dim i As Integer
@@ -1456,8 +1466,6 @@ Public Class mainForm
     End Sub
 
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
-        ' cleanup leaves the timer running with QList empty. Indexing QList(Qindex) then throws,
-        ' and that exception is ignored here.
         Try
             Dim qp As QuestionPartClass = QList(Qindex).CurrentQuestionPart
             Dim image As ImageClass = imageHash(qp.image)
@@ -1586,7 +1594,7 @@ Public Class mainForm
             lines = s.Split(vbLf)
 
             For Each s In lines
-                parts = s.Split("=")
+                parts = s.Split(New Char() {"="c}, 2)
 
                 Select Case parts(0)
                     Case "major"
@@ -1600,7 +1608,9 @@ Public Class mainForm
                 End Select
             Next
         Catch ex As Exception
-
+            MsgBox("Unable to check for an update.  Please try again later.")
+            CheckForUpdateToolStripMenuItem.Enabled = True
+            Return
         End Try
 
         ' For example, a remote 3.1.0 against a local 3.0.5 is newer on minor, and build is only

@@ -3,8 +3,8 @@
    on standard error. */
 #include <stdio.h>
 
-long MessageBeep(long type)
+int MessageBeep(unsigned int type)
 {
-    fprintf(stderr, "MessageBeep(%ld)\n", type);
+    fprintf(stderr, "MessageBeep(%u)\n", type);
     return 1;
 }
