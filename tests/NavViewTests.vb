@@ -55,6 +55,34 @@ Namespace Global.NavView.Tests
         End Sub
 
         <Fact>
+        Public Sub Start_RefusesAQpRowNamingAMissingImageOrString()
+            Dim form As mainForm = NewMainForm()
+            Dim shipped As Hashtable() = {stringHash, imageHash, qpHash}
+            Try
+                For Each row As String In {"QP1:I_NONE::S_BOW_VIEW:T_PDV:Q_LIGHTS:A_PDV:A_SAIL:A_ANCHOR:A_NUC:1:4", _
+                                           "QP1:I_PDV_BOW::S_BOW_VIEW:T_NONE:Q_LIGHTS:A_PDV:A_SAIL:A_ANCHOR:A_NUC:1:4"}
+                    InNewFolder(Sub(folder)
+                                    For Each name As String In {"strings.nd", "images.nd"}
+                                        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), Path.Combine(folder, name))
+                                    Next
+                                    File.WriteAllText(Path.Combine(folder, "crc.nd"), "label:nav3.0" & vbLf)
+                                    File.WriteAllText(Path.Combine(folder, "qp.nd"), "label:nav3.0" & vbLf & row & vbLf)
+                                    Directory.SetCurrentDirectory(folder)
+                                    stringHash = New Hashtable
+                                    imageHash = New Hashtable
+                                    qpHash = New Hashtable
+                                    Assert.Equal("Error: File qp.nd appears to be corrupt.", MessageBeforeEnd(Sub() CallPrivate(form, "LoadAndVerifyData")))
+                                End Sub)
+                Next
+            Finally
+                stringHash = shipped(0)
+                imageHash = shipped(1)
+                qpHash = shipped(2)
+                StartInOutputFolder()
+            End Try
+        End Sub
+
+        <Fact>
         Public Sub CommandLine_InstallWritesIdNd_UninstallRemovesIt()
             InNewFolder(Sub(folder)
                             Dim idFile As String = Path.Combine(folder, "id.nd")
@@ -85,6 +113,15 @@ Namespace Global.NavView.Tests
 
                 My.Settings.animateLights = True
                 PaintRule(flashing)
+                Assert.True(flashing.Timer1.Enabled)
+
+                ' A window whose flashing light is off when it is painted starts the timer too.
+                Dim light As LightClass = CType(imageHash("I_ACV_BOW"), ImageClass).getLight(0)
+                light.clockTick(1)
+                Assert.False(light.isLit(1))
+                flashing.Timer1.Enabled = False
+                PaintRule(flashing)
+                light.clockTick(1)
                 Assert.True(flashing.Timer1.Enabled)
             Finally
                 My.Settings.Reload()

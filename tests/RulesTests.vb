@@ -116,8 +116,11 @@ Namespace Global.SoldaTro.Tests
             Dim sounds As Dictionary(Of String, String) = File.ReadAllLines("sounds.nd").Skip(1).Select(Function(l) l.Split(":"c)).ToDictionary(Function(p) p(0), Function(p) p(1))
             For Each entry As String() In File.ReadAllLines("crc.nd").Skip(1).Select(Function(l) l.Split(":"c))
                 Dim file As String = If(entry(0) = "I", "bitmaps/" & strings(images(entry(1))), "sounds/" & sounds(entry(1)))
-                Assert.Equal(entry(2), Hex(SoldaTro.crc.GetCrc32(SoldaTro.crc.calculateFileCRC(file))))
-                Assert.Equal(entry(2), Hex(NavView.crc.GetCrc32(NavView.crc.calculateFileCRC(file))))
+                ' Each file is read while another reader holds it open.
+                Using held As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read)
+                    Assert.Equal(entry(2), Hex(SoldaTro.crc.GetCrc32(SoldaTro.crc.calculateFileCRC(file))))
+                    Assert.Equal(entry(2), Hex(NavView.crc.GetCrc32(NavView.crc.calculateFileCRC(file))))
+                End Using
             Next
         End Sub
     End Class

@@ -205,7 +205,7 @@ Module Globals
 
     End Function
 
-    Public Declare Function MessageBeep Lib "user32" (ByVal wType As Long) As Long
+    Public Declare Function MessageBeep Lib "user32" (ByVal wType As Integer) As Integer
 
     '    Declare constants for intrinsic sounds/messages
     Public Const MB_ICONASTERISK As Long = &H40&

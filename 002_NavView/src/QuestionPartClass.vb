@@ -80,6 +80,12 @@ Public Class QuestionPartClass
     ''' </summary>
     Private qasked As Boolean
 
+    ''' <summary>
+    ''' the random-number generator that shuffles every part, so parts shuffled within the same
+    ''' clock tick don't share a seed
+    ''' </summary>
+    Private Shared Generator As New Random
+
 #End Region
 
 #Region " Constructors "
@@ -137,9 +143,6 @@ Public Class QuestionPartClass
         ' random value on down. For example, if random is 2, then items 2 on down
         ' are scrambled.
         '---------------------------------------------------------------------------
-
-        ' Initialize the random-number generator.
-        Dim Generator As New Random
 
         ' initialize text to the quiz choices order
         qtext = CType(qquizChoices.Clone(), String())

@@ -167,11 +167,10 @@ Public Class RuleForm
             End Select
             ' A flashing light is drawn in yellow only while its current state is on. In the off
             ' state the picture underneath shows through.
-            If Not l.isLit(1) Then Continue For
-            graphic.FillEllipse(System.Drawing.Brushes.Yellow, lightX, lightY, 12, 12)
+            If l.isLit(1) Then graphic.FillEllipse(System.Drawing.Brushes.Yellow, lightX, lightY, 12, 12)
 
-            ' The timer is started only once an image has a flashing light, so rules with only
-            ' steady lights do no timed redraws, and only while Options' Animate lights is set.
+            ' The timer is started once an image has a flashing light, lit or not, so rules with
+            ' only steady lights do no timed redraws, and only while Options' Animate lights is set.
             Timer1.Enabled = My.Settings.animateLights
         Next
 

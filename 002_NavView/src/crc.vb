@@ -54,7 +54,7 @@ Module crc
     Public Function calculateFileCRC(ByVal strFile As String) As Integer
         ' Opens a file and reads it into fileBuffer(),
         ' and then calculates the CRC of the file.
-        Dim fStream As New System.IO.FileStream(strFile, System.IO.FileMode.Open)
+        Dim fStream As New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         Dim fileBuffer(fStream.Length - 1) As Byte
         fStream.Read(fileBuffer, 0, CInt(fStream.Length))
         fStream.Close()

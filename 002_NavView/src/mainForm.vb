@@ -407,6 +407,7 @@ Public Class mainForm
                     End
                 End If
             Loop
+            cfile.Close()
         Else
             MsgBox("File crc.ndDoes Not Exist")
             End
@@ -436,7 +437,7 @@ Public Class mainForm
 
                 ' Verify our images, sounds, and strings.  (Some are allowed to be empty
                 ' in certain situations).
-                If ((splitrow(1) <> "") And imageHash(splitrow(1) = "")) Then
+                If ((splitrow(1) <> "") And imageHash(splitrow(1)) Is Nothing) Then
                     DPRINT("QP " & splitrow(0) & ": invalid image " & splitrow(1))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
@@ -446,39 +447,39 @@ Public Class mainForm
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If stringHash(splitrow(3) = "") Then
+                If stringHash(splitrow(3)) = "" Then
                     DPRINT("QP " & splitrow(0) & ": invalid learn caption " & splitrow(3))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If stringHash(splitrow(4) = "") Then
+                If stringHash(splitrow(4)) = "" Then
                     DPRINT("QP " & splitrow(0) & ": invalid learn text " & splitrow(4))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(5) <> "") And stringHash(splitrow(5) = "")) Then
+                If ((splitrow(5) <> "") And stringHash(splitrow(5)) = "") Then
                     DPRINT("QP " & splitrow(0) & ": invalid quiz caption " & splitrow(5))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If ((splitrow(6) <> "") And stringHash(splitrow(6) = "")) Then
+                If ((splitrow(6) <> "") And stringHash(splitrow(6)) = "") Then
                     DPRINT("QP " & splitrow(0) & ": invalid quiz choice A " & splitrow(6))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(7) <> "") And stringHash(splitrow(7) = "")) Then
+                If ((splitrow(7) <> "") And stringHash(splitrow(7)) = "") Then
                     DPRINT("QP " & splitrow(0) & ": invalid quiz choice B " & splitrow(7))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If ((splitrow(8) <> "") And stringHash(splitrow(8) = "")) Then
+                If ((splitrow(8) <> "") And stringHash(splitrow(8)) = "") Then
                     DPRINT("QP " & splitrow(0) & ": invalid quiz choice C " & splitrow(8))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(9) <> "") And stringHash(splitrow(9) = "")) Then
+                If ((splitrow(9) <> "") And stringHash(splitrow(9)) = "") Then
                     DPRINT("QP " & splitrow(0) & ": invalid quiz choice D " & splitrow(9))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
@@ -687,7 +688,7 @@ Public Class mainForm
 
             lines = line.Split(CType(vbLf, Char()))
             For Each line In lines
-                bits = line.Split(CType("=", Char()))
+                bits = line.Split(CType("=", Char()), 2)
                 Select Case bits(0)
                     Case "major"
                         major = Int(bits(1))
@@ -700,13 +701,13 @@ Public Class mainForm
                 End Select
             Next
         Catch ex2 As Exception
-            ' do nothing
+            MsgBox("Unable to check for an update.  Please try again later.")
+            CheckForUpdateToolStripMenuItem.Enabled = True
+            Return
         End Try
 
-        ' A failed download or parse leaves major, minor and build at 0, so no update is found and
-        ' the "latest version" message appears even when offline. Versions compare major first,
-        ' then minor, then build. If 3.1.5 is running, a server 3.2.0 or 3.1.9 offers an update,
-        ' while 3.1.4 does not.
+        ' Versions compare major first, then minor, then build. If 3.1.5 is running, a server
+        ' 3.2.0 or 3.1.9 offers an update, while 3.1.4 does not.
         If major > My.Application.Info.Version.Major Then
             update = True
         End If
