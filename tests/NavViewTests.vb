@@ -30,9 +30,7 @@ Namespace Global.NavView.Tests
 
         ' Paints a rule window's picture as the window does when it is drawn.
         Public Sub PaintRule(ByVal rule As RuleForm)
-            Using canvas As New Bitmap(rule.PictureBox1.Width, rule.PictureBox1.Height), g As Graphics = Graphics.FromImage(canvas)
-                CallPrivate(rule, "PictureBox1_Paint", rule.PictureBox1, New PaintEventArgs(g, New Rectangle(Point.Empty, canvas.Size)))
-            End Using
+            PaintPicture(rule, "PictureBox1_Paint", rule.PictureBox1)
         End Sub
     End Module
 

@@ -140,9 +140,7 @@ Namespace Global.SoldaTro.Tests
                 Click(form, "button_Next")
                 Assert.Equal(Text("T_STARBOARD"), form.Label1.Text)
                 Assert.False(form.Timer.Enabled)
-                Using canvas As New Bitmap(form.PictureBox.Width, form.PictureBox.Height), g As Graphics = Graphics.FromImage(canvas)
-                    CallPrivate(form, "PictureBox_Paint", form.PictureBox, New PaintEventArgs(g, New Rectangle(Point.Empty, canvas.Size)))
-                End Using
+                PaintPicture(form, "PictureBox_Paint", form.PictureBox)
             Finally
                 qpHash.Remove("QP3005")
                 questionHash.Remove("3005")

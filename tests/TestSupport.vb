@@ -12,6 +12,13 @@ Friend Module TestSupport
         End Try
     End Function
 
+    ' Paints a window's picture through the window's own Paint handler, as when it is drawn.
+    Public Sub PaintPicture(ByVal window As Form, ByVal handler As String, ByVal box As Control)
+        Using canvas As New Bitmap(box.Width, box.Height), g As Graphics = Graphics.FromImage(canvas)
+            CallPrivate(window, handler, box, New PaintEventArgs(g, New Rectangle(Point.Empty, canvas.Size)))
+        End Using
+    End Sub
+
     Public Function PrivateField(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, Members).GetValue(target)
     End Function

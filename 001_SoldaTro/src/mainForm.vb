@@ -53,10 +53,10 @@ Public Class mainForm
     End Sub
 
     ''' <summary>
-    ''' This handles ResizeEnd and Resize, so it runs after a drag resize, when the window is
-    ''' maximized or restored, and when Load calls it directly.
+    ''' This handles Resize, so it runs on every change of size (a drag, maximize or restore) and
+    ''' when Load calls it directly.
     ''' </summary>
-    Private Sub mainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd, MyBase.Resize
+    Private Sub mainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim x As Integer
         Dim y As Integer
         Dim w As Integer
@@ -137,7 +137,7 @@ Public Class mainForm
         Label3.Text = ""
         Label4.Text = ""
 
-        ' Called here because ResizeEnd does not fire for the first layout.
+        ' Called here because Resize does not fire for the first layout.
         mainForm_Resize(sender, e)
 
         ' if nag screen turned off, we must be registered
