@@ -15,59 +15,59 @@ Public Class QuestionClass
     ''' fields throws.
     ''' </summary>
     Public Sub New(ByVal data As String)
-        Dim b() As String = data.Split(":")
+        Dim fields() As String = data.Split(":")
         Dim count As Integer
         Dim i As Integer
 
-        nID = CInt(Val(b(0)))
+        nID = CInt(Val(fields(Qid)))
 
-        If b(1) = "True" Then
+        If fields(Qinland) = "True" Then
             bInland = True
-        ElseIf b(1) = "False" Then
+        ElseIf fields(Qinland) = "False" Then
             bInland = False
         Else
             DPRINT("Error: invalid inland.  Qid = " & Str(nID))
         End If
 
-        If b(2) = "True" Then
+        If fields(Qinternational) = "True" Then
             bInternational = True
-        ElseIf b(2) = "False" Then
+        ElseIf fields(Qinternational) = "False" Then
             bInternational = False
         Else
             DPRINT("Error: invalid international.  Qid = " & Str(nID))
         End If
 
-        If b(3) = "True" Then
+        If fields(Qbasic) = "True" Then
             bBasic = True
-        ElseIf b(3) = "False" Then
+        ElseIf fields(Qbasic) = "False" Then
             bBasic = False
         Else
             DPRINT("Error: invalid basic.  Qid = " & Str(nID))
         End If
 
-        If b(4) = "True" Then
+        If fields(Qadvanced) = "True" Then
             bAdvanced = True
-        ElseIf b(4) = "False" Then
+        ElseIf fields(Qadvanced) = "False" Then
             bAdvanced = False
         Else
             DPRINT("Error: invalid advanced.  Qid = " & Str(nID))
         End If
 
         ' Help text comes international first, then inland.
-        strInternationalHelp = b(5)
-        strInlandHelp = b(6)
+        strInternationalHelp = fields(QinternationalHelp)
+        strInlandHelp = fields(QinlandHelp)
 
         numberOfParts = 0
-        ' The part count is b.Length - 7; e.g. 10 fields give 3 parts. With no parts, part becomes
-        ' an empty array: complete and correct read True, asked reads False, and
+        ' The part count is fields.Length - 7; e.g. 10 fields give 3 parts. With no parts, part
+        ' becomes an empty array: complete and correct read True, asked reads False, and
         ' CurrentQuestionPart throws.
-        For i = 7 To b.Length - 1
+        For i = QnumQparts To fields.Length - 1
             numberOfParts += 1
         Next
         ReDim Preserve part(numberOfParts - 1)
         count = 0
-        For i = 7 To b.Length - 1
-            part(count) = qpHash(b(i))
+        For i = QnumQparts To fields.Length - 1
+            part(count) = qpHash(fields(i))
             count += 1
         Next
     End Sub
@@ -213,28 +213,28 @@ Public Class QuestionPartClass
     ''' empty choice number marks a study-only part.
     ''' </summary>
     Public Sub New(ByVal data As String)
-        Dim a() As String = data.Split(":")
-        qid = a(0) 'qid is not used very much
-        qimage = a(1)
-        qsound = a(2)
-        qlearnCaption = a(3)
-        qlearnText = a(4)
-        qquizCaption = a(5)
-        qquizChoices(0) = a(6)
-        qquizChoices(1) = a(7)
-        qquizChoices(2) = a(8)
-        qquizChoices(3) = a(9)
-        If a(10) = "" Then
+        Dim fields() As String = data.Split(":")
+        qid = fields(QPid) 'qid is not used very much
+        qimage = fields(QPimage)
+        qsound = fields(QPsound)
+        qlearnCaption = fields(QPlearnCaption)
+        qlearnText = fields(QPlearnText)
+        qquizCaption = fields(QPquizCaption)
+        qquizChoices(0) = fields(QPquizA)
+        qquizChoices(1) = fields(QPquizB)
+        qquizChoices(2) = fields(QPquizC)
+        qquizChoices(3) = fields(QPquizD)
+        If fields(QPcorrect) = "" Then
             qcorrectChoice = ""
         Else
             ' The correct choice is kept as text so guesses still match after shuffling; e.g. "3"
             ' stores qquizChoices(2).
-            qcorrectChoice = qquizChoices(CDbl(a(10)) - 1)
+            qcorrectChoice = qquizChoices(CDbl(fields(QPcorrect)) - 1)
         End If
-        If a(11) = "" Then
+        If fields(QPrandomizable) = "" Then
             qrandomizable = 0
         Else
-            qrandomizable = Val(a(11))
+            qrandomizable = Val(fields(QPrandomizable))
         End If
     End Sub
     Public Sub randomize()

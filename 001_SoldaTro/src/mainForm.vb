@@ -39,12 +39,12 @@ Public Class mainForm
         ' DebugIndex counts how many characters of "~debug" have matched so far. After all six it
         ' is 7, and only then does Enter switch debug on. Enter also fails to match Mid("~debug",
         ' 7, 1), which is "", so the counter goes back to 1 on the same keystroke.
-        If DebugIndex = Len("~debug") + 1 And e.KeyChar = ControlChars.Cr Then
+        If DebugIndex = Len(DebugString) + 1 And e.KeyChar = ControlChars.Cr Then
             DebugEnabled = True
             DPRINT("Enabling debug mode")
             DebugForm.Show()
         End If
-        If e.KeyChar = Mid("~debug", DebugIndex, 1) Then
+        If e.KeyChar = Mid(DebugString, DebugIndex, 1) Then
             DebugIndex += 1
             DPRINT("DebugIndex = " & Str(DebugIndex))
         Else
@@ -188,7 +188,7 @@ Public Class mainForm
         i = data.IndexOf(":")
         data = data.Substring(i + 1)
 
-        If data <> "nav3.0" Then
+        If data <> version Then
             s = "FILE " & file & " shows " & data & " but should be nav3.0"
             DPRINT(s)
             MsgBox("WARNING: Old data files have been detected.  SoldaTro may not run properly.  Please re-install SoldaTro to ensure the proper data files are being used.")
@@ -213,18 +213,18 @@ Public Class mainForm
         Dim parts(3) As String     ' temporary storage for each line
 
         ' load up the strings
-        If IO.File.Exists("strings.nd") Then
-            Dim strStream As New IO.StreamReader("strings.nd")
+        If IO.File.Exists(fdStrings) Then
+            Dim strStream As New IO.StreamReader(fdStrings)
 
-            ' Each file's CRC starts from a fresh seed and folds in the literal "nav3.0", not the
+            ' Each file's CRC starts from a fresh seed and folds in version ("nav3.0"), not the
             ' version line actually read. The stored "ck" value therefore covers that tag plus
             ' every record line before the "ck" line. The check only runs when a "ck" line is
             ' reached, and nothing after it is read.
             fileCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = strStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "strings.nd")
-            fileCRC = crc.AddCrc32("nav3.0", fileCRC)
+            VerifyFileVersion(line, fdStrings)
+            fileCRC = crc.AddCrc32(version, fileCRC)
 
             Do While strStream.Peek <> -1
                 System.Threading.Thread.Sleep(0)
@@ -232,7 +232,7 @@ Public Class mainForm
                 parts = line.Split(":")
                 If parts(0) = "ck" Then
                     ' we are done -- so check the CRC value
-                    VerifyCRC(fileCRC, parts(1), "strings.nd")
+                    VerifyCRC(fileCRC, parts(1), fdStrings)
                     strStream.Close()
                     Exit Do
                 End If
@@ -248,15 +248,15 @@ Public Class mainForm
         End If
 
         ' load up the images
-        If IO.File.Exists("images.nd") Then
-            Dim imgStream As New IO.StreamReader("images.nd")
+        If IO.File.Exists(fdImages) Then
+            Dim imgStream As New IO.StreamReader(fdImages)
             Dim img As ImageClass
 
             fileCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = imgStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "images.nd")
-            fileCRC = crc.AddCrc32("nav3.0", fileCRC)
+            VerifyFileVersion(line, fdImages)
+            fileCRC = crc.AddCrc32(version, fileCRC)
 
             Do While imgStream.Peek <> -1
                 System.Threading.Thread.Sleep(0)
@@ -264,7 +264,7 @@ Public Class mainForm
                 parts = line.Split(":")
                 If parts(0) = "ck" Then
                     ' we are done -- so check the CRC value
-                    VerifyCRC(fileCRC, parts(1), "images.nd")
+                    VerifyCRC(fileCRC, parts(1), fdImages)
                     imgStream.Close()
                     Exit Do
                 End If
@@ -280,22 +280,22 @@ Public Class mainForm
         End If
 
         ' load up the sounds
-        If IO.File.Exists("sounds.nd") Then
-            Dim sndStream As New IO.StreamReader("sounds.nd")
+        If IO.File.Exists(fdSounds) Then
+            Dim sndStream As New IO.StreamReader(fdSounds)
             Dim snd As SoundClass
 
             fileCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = sndStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "sounds.nd")
-            fileCRC = crc.AddCrc32("nav3.0", fileCRC)
+            VerifyFileVersion(line, fdSounds)
+            fileCRC = crc.AddCrc32(version, fileCRC)
 
             Do While sndStream.Peek <> -1
                 line = sndStream.ReadLine
                 parts = line.Split(":")
                 If parts(0) = "ck" Then
                     ' we are done -- so check the CRC value
-                    VerifyCRC(fileCRC, parts(1), "sounds.nd")
+                    VerifyCRC(fileCRC, parts(1), fdSounds)
                     sndStream.Close()
                     Exit Do
                 End If
@@ -311,8 +311,8 @@ Public Class mainForm
         End If
 
         ' do extended data validation 
-        If IO.File.Exists("crc.nd") Then
-            Dim crcStream As New IO.StreamReader("crc.nd")
+        If IO.File.Exists(fdCRC) Then
+            Dim crcStream As New IO.StreamReader(fdCRC)
             Dim crcCRC As Integer
             Dim img As ImageClass
             Dim snd As SoundClass
@@ -324,7 +324,7 @@ Public Class mainForm
             crcCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = crcStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "crc.nd")
+            VerifyFileVersion(line, fdCRC)
 
             Do While crcStream.Peek <> -1
                 line = crcStream.ReadLine
@@ -332,13 +332,13 @@ Public Class mainForm
                 If parts(0) = "I" Then
                     ' the next bit is just the id of an image
                     img = imageHash(parts(1))
-                    bmpFileName = "bitmaps/" & stringHash(img.getBitmap())
+                    bmpFileName = pathImages & stringHash(img.getBitmap())
                     bmpFileCRC = crc.calculateFileCRC(bmpFileName)
                     VerifyCRC(bmpFileCRC, parts(2), bmpFileName)
                 ElseIf parts(0) = "S" Then
                     ' the next bit is just the id of a sound
                     snd = soundHash(parts(1))
-                    wavFileName = "sounds/" & snd.getWavFile()
+                    wavFileName = pathSounds & snd.getWavFile()
                     wavFileCRC = crc.calculateFileCRC(wavFileName)
                     DPRINT("Verifying sound file " & wavFileName)
                     VerifyCRC(wavFileCRC, parts(2), wavFileName)
@@ -354,8 +354,8 @@ Public Class mainForm
         End If
 
         ' load up the simple questions
-        If IO.File.Exists("qp.nd") Then
-            Dim qpStream As New IO.StreamReader("qp.nd")
+        If IO.File.Exists(fdQP) Then
+            Dim qpStream As New IO.StreamReader(fdQP)
             Dim qp As QuestionPartClass
             Dim qpCRC As Integer
             Dim num As Integer
@@ -364,100 +364,100 @@ Public Class mainForm
             qpCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = qpStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "qp.nd")
-            qpCRC = crc.AddCrc32("nav3.0", qpCRC)
+            VerifyFileVersion(line, fdQP)
+            qpCRC = crc.AddCrc32(version, qpCRC)
 
             Do While qpStream.Peek <> -1
                 line = qpStream.ReadLine
                 parts = line.Split(":")
                 If parts(0) = "ck" Then
                     ' we are done -- so check the CRC value
-                    VerifyCRC(qpCRC, parts(1), "qp.nd")
+                    VerifyCRC(qpCRC, parts(1), fdQP)
                     qpStream.Close()
                     Exit Do
                 End If
 
                 ' verify each of the fields in qp records
-                If parts(1) <> "" And imageHash(parts(1)) Is Nothing Then
-                    DPRINT("QP " & parts(0) & ": invalid image " & parts(1))
+                If parts(QPimage) <> "" And imageHash(parts(QPimage)) Is Nothing Then
+                    DPRINT("QP " & parts(QPid) & ": invalid image " & parts(QPimage))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(2) <> "" And soundHash(parts(2)) Is Nothing Then
-                    DPRINT("QP " & parts(0) & ": invalid sound " & parts(2))
+                If parts(QPsound) <> "" And soundHash(parts(QPsound)) Is Nothing Then
+                    DPRINT("QP " & parts(QPid) & ": invalid sound " & parts(QPsound))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If stringHash(parts(3)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid learn caption " & parts(3))
+                If stringHash(parts(QPlearnCaption)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid learn caption " & parts(QPlearnCaption))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If stringHash(parts(4)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid learn text " & parts(4))
+                If stringHash(parts(QPlearnText)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid learn text " & parts(QPlearnText))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(5) <> "" And stringHash(parts(5)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid quiz caption " & parts(5))
+                If parts(QPquizCaption) <> "" And stringHash(parts(QPquizCaption)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid quiz caption " & parts(QPquizCaption))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(6) <> "" And stringHash(parts(6)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid quiz choice A " & parts(6))
+                If parts(QPquizA) <> "" And stringHash(parts(QPquizA)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid quiz choice A " & parts(QPquizA))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(7) <> "" And stringHash(parts(7)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid quiz choice B " & parts(7))
+                If parts(QPquizB) <> "" And stringHash(parts(QPquizB)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid quiz choice B " & parts(QPquizB))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(8) <> "" And stringHash(parts(8)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid quiz choice C " & parts(8))
+                If parts(QPquizC) <> "" And stringHash(parts(QPquizC)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid quiz choice C " & parts(QPquizC))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(9) <> "" And stringHash(parts(9)) = "" Then
-                    DPRINT("QP " & parts(0) & ": invalid quiz choice D " & parts(9))
+                If parts(QPquizD) <> "" And stringHash(parts(QPquizD)) = "" Then
+                    DPRINT("QP " & parts(QPid) & ": invalid quiz choice D " & parts(QPquizD))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
                 ' The correct answer must be 1 to 4, one per button. Val yields 0 for non-numeric
                 ' text, so "x" reads as 0 and is rejected.
-                If parts(10) <> "" Then
-                    num = Val(parts(10))
+                If parts(QPcorrect) <> "" Then
+                    num = Val(parts(QPcorrect))
 
                     If num < 1 Or num > 4 Then
-                        DPRINT("QP " & parts(0) & ": invalid correct value " & parts(10))
+                        DPRINT("QP " & parts(QPid) & ": invalid correct value " & parts(QPcorrect))
                         MsgBox("Error: File qp.nd appears to be corrupt.")
                         End
                     End If
                 End If
 
-                If parts(11) <> "" Then
+                If parts(QPrandomizable) <> "" Then
                     ' The randomizable value must lie in 0 to 4. Val stops at the first
                     ' non-numeric character, so "2b" reads as 2.
-                    readme = Val(parts(11))
+                    readme = Val(parts(QPrandomizable))
 
                     If readme < 0 Or readme > 4 Then
-                        DPRINT("QP " & parts(0) & ": invalid randomizable " & parts(11))
+                        DPRINT("QP " & parts(QPid) & ": invalid randomizable " & parts(QPrandomizable))
                         MsgBox("Error: File qp.nd appears to be corrupt.")
                         End
                     End If
                 End If
 
                 qp = New QuestionPartClass(line)
-                qpHash.Add(parts(0), qp)
+                qpHash.Add(parts(QPid), qp)
 
                 qpCRC = crc.AddCrc32(line, qpCRC)
             Loop
@@ -467,8 +467,8 @@ Public Class mainForm
         End If
 
         ' load up the questions
-        If IO.File.Exists("questions.nd") Then
-            Dim qStream As New IO.StreamReader("questions.nd")
+        If IO.File.Exists(fdQuestions) Then
+            Dim qStream As New IO.StreamReader(fdQuestions)
             Dim q As QuestionClass
             Dim qCRC As Integer
             Dim i As Integer
@@ -476,15 +476,15 @@ Public Class mainForm
             qCRC = crc.InitCrc32(&HEDB88320, -1)
 
             line = qStream.ReadLine  ' first line is file version
-            VerifyFileVersion(line, "questions.nd")
-            qCRC = crc.AddCrc32("nav3.0", qCRC)
+            VerifyFileVersion(line, fdQuestions)
+            qCRC = crc.AddCrc32(version, qCRC)
 
             Do While qStream.Peek <> -1
                 line = qStream.ReadLine
                 parts = line.Split(":")
                 If parts(0) = "ck" Then
                     ' we are done -- so check the CRC value
-                    VerifyCRC(qCRC, parts(1), "questions.nd")
+                    VerifyCRC(qCRC, parts(1), fdQuestions)
                     qStream.Close()
                     Exit Do
                 End If
@@ -492,56 +492,56 @@ Public Class mainForm
                 ' questions.nd records are: 0 id, 1 inland, 2 international, 3 basic, 4 advanced,
                 ' 5 international help, 6 inland help, 7 onward question-part ids. The four flags
                 ' must be exactly "True" or "False", and the comparison is case-sensitive.
-                If parts(1) <> "True" And parts(1) <> "False" Then
-                    DPRINT("Question " & parts(0) & ": invalid inland " & parts(1))
+                If parts(Qinland) <> "True" And parts(Qinland) <> "False" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid inland " & parts(Qinland))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(2) <> "True" And parts(2) <> "False" Then
-                    DPRINT("Question " & parts(0) & ": invalid international " & parts(2))
+                If parts(Qinternational) <> "True" And parts(Qinternational) <> "False" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid international " & parts(Qinternational))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(3) <> "True" And parts(3) <> "False" Then
-                    DPRINT("Question " & parts(0) & ": invalid basic " & parts(3))
+                If parts(Qbasic) <> "True" And parts(Qbasic) <> "False" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid basic " & parts(Qbasic))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(4) <> "True" And parts(4) <> "False" Then
-                    DPRINT("Question " & parts(0) & ": invalid advanced " & parts(4))
+                If parts(Qadvanced) <> "True" And parts(Qadvanced) <> "False" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid advanced " & parts(Qadvanced))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
                 ' An inland question must carry inland help and an international one must carry
                 ' international help. DisplayHelp needs a "page(" tag from one of them.
-                If parts(1) = "True" And parts(6) = "" Then
-                    DPRINT("Question " & parts(0) & ": invalid inland help " & parts(6))
+                If parts(Qinland) = "True" And parts(QinlandHelp) = "" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid inland help " & parts(QinlandHelp))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
-                If parts(2) = "True" And parts(5) = "" Then
-                    DPRINT("Question " & parts(0) & ": invalid international help " & parts(5))
+                If parts(Qinternational) = "True" And parts(QinternationalHelp) = "" Then
+                    DPRINT("Question " & parts(Qid) & ": invalid international help " & parts(QinternationalHelp))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
                 ' Every part id from field 7 on must already be in qpHash, so qp.nd has to load
                 ' before questions.nd.
-                For i = 7 To parts.Length - 1
+                For i = QnumQparts To parts.Length - 1
                     If qpHash.Contains(parts(i)) = False Then
-                        DPRINT("Question " & parts(0) & ": invalid qid " & parts(i))
+                        DPRINT("Question " & parts(Qid) & ": invalid qid " & parts(i))
                         MsgBox("Error: File questions.nd appears to be corrupt.")
                         End
                     End If
                 Next
 
                 q = New QuestionClass(line)
-                questionHash.Add(parts(0), q)
+                questionHash.Add(parts(Qid), q)
 
                 qCRC = crc.AddCrc32(line, qCRC)
             Loop
@@ -605,7 +605,7 @@ Public Class mainForm
 
         lightDialog.Dispose()
 
-        Initialize(1, False, sequenced, inland, international, basic, advanced)
+        Initialize(qtLights, False, sequenced, inland, international, basic, advanced)
     End Sub
 
     Private Sub SoundsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnSoundsMenuItem.Click
@@ -634,7 +634,7 @@ Public Class mainForm
 
         soundDialog.Dispose()
 
-        Initialize(2, False, sequenced, inland, international)
+        Initialize(qtSounds, False, sequenced, inland, international)
     End Sub
 
     Private Sub DayshapesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnDayshapesMenuItem.Click
@@ -661,7 +661,7 @@ Public Class mainForm
 
         shapesDialog.Dispose()
 
-        Initialize(3, False, sequenced)
+        Initialize(qtDaymarks, False, sequenced)
     End Sub
 
     Private Sub AllRulesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnAllMenuItem.Click
@@ -688,7 +688,7 @@ Public Class mainForm
 
         shapesDialog.Dispose()
 
-        Initialize(4, False, sequenced)
+        Initialize(qtAll, False, sequenced)
     End Sub
 
     Private Sub cleanup()
@@ -764,32 +764,32 @@ Public Class mainForm
         ' filters) and 4 is everything. Qindex serves as the element count while the list grows.
         For Each de In questionHash
             q = de.Value
-            If ruletype = 1 Then
+            If ruletype = qtLights Then
                 ' The flags are compared for equality, so an unchecked box matches questions
                 ' without that flag. With inland True and international False, a question marked
                 ' neither still passes through q.international = False.
                 If (q.inland = inland Or q.international = international) And _
-                    (q.basic = basic Or q.advanced = advanced) And q.id >= 10 And q.id <= 1000 Then
+                    (q.basic = basic Or q.advanced = advanced) And q.id >= LIGHT_MIN And q.id <= LIGHT_MAX Then
                     Array.Resize(QList, Qindex + 1)
                     QList(Qindex) = q
                     Qindex += 1
                 End If
-            ElseIf ruletype = 2 Then
+            ElseIf ruletype = qtSounds Then
                 If (q.inland = inland Or q.international = international) And _
-                    (q.id >= 3000 And q.id <= 3240) Then
+                    (q.id >= SOUND_MIN And q.id <= SOUND_MAX) Then
                     ' don't ignore inland for sound statements
                     Array.Resize(QList, Qindex + 1)
                     QList(Qindex) = q
                     Qindex += 1
                 End If
-            ElseIf ruletype = 3 Then
-                If (q.id >= 2000 And q.id <= 2100) Then
+            ElseIf ruletype = qtDaymarks Then
+                If (q.id >= DAYMARK_MIN And q.id <= DAYMARK_MAX) Then
                     ' simple dayshape questions
                     Array.Resize(QList, Qindex + 1)
                     QList(Qindex) = q
                     Qindex += 1
                 End If
-            ElseIf ruletype = 4 Then
+            ElseIf ruletype = qtAll Then
                 ' everything
                 Array.Resize(QList, Qindex + 1)
                 QList(Qindex) = q
@@ -867,7 +867,7 @@ Public Class mainForm
         Dim image As ImageClass = imageHash(qp.image)
 
         id = QList(Qindex).id
-        If id >= 10 And id <= 1000 Then
+        If id >= LIGHT_MIN And id <= LIGHT_MAX Then
             PictureBox.BackColor = My.Settings.nightColor
         ElseIf qp.image = "RESTRICTED_VISIBILITY" Then
             PictureBox.BackColor = My.Settings.fogColor
@@ -879,9 +879,9 @@ Public Class mainForm
         If qp.image <> "" AndAlso imageHash.Contains(qp.image) AndAlso image.getBitmap <> "" Then
             ' In learn mode the bitmap always shows. In a quiz it shows only once the question is
             ' complete, except dayshape questions (2000 to 2100), which always show it.
-            If Quiz = False Or (Quiz And QList(Qindex).complete) Or (id >= 2000 And id <= 2100) Then
+            If Quiz = False Or (Quiz And QList(Qindex).complete) Or (id >= DAYMARK_MIN And id <= DAYMARK_MAX) Then
                 ' load the bitmap and make it ghosted
-                Dim filename As String = "bitmaps/" & stringHash(image.getBitmap())
+                Dim filename As String = pathImages & stringHash(image.getBitmap())
                 displayBitmap = New Bitmap(filename)
                 ' White pixels become transparent, so the background colour chosen above shows
                 ' through the bitmap.
@@ -986,7 +986,7 @@ Public Class mainForm
                 Dim light As LightClass = image.getLight(i)
 
                 Select Case light.type
-                    Case 4004, 4005, 4006, 4007, 4008, 4009, 4010, 4011
+                    Case LIGHT_YELLOW_120 To LIGHT_SUBMARINE
                         Timer.Enabled = True
                         Exit For
                 End Select
@@ -1101,19 +1101,19 @@ Public Class mainForm
             Select Case light.type
                 ' Every light is a 12×12 circle at its x,y. Types 4000 to 4003 are steady, while
                 ' 4004 to 4011 are drawn yellow only while isLit.
-                Case 4000
+                Case LIGHT_WHITE
                     ' nothing fancy
                     g.FillEllipse(Brushes.White, light.x, light.y, 12, 12)
-                Case 4001
+                Case LIGHT_RED
                     ' nothing fancy
                     g.FillEllipse(Brushes.Red, light.x, light.y, 12, 12)
-                Case 4002
+                Case LIGHT_GREEN
                     ' nothing fancy
                     g.FillEllipse(Brushes.Green, light.x, light.y, 12, 12)
-                Case 4003
+                Case LIGHT_YELLOW
                     ' nothing fancy
                     g.FillEllipse(Brushes.Yellow, light.x, light.y, 12, 12)
-                Case 4004, 4005, 4006, 4007, 4008, 4009, 4010, 4011
+                Case LIGHT_YELLOW_120 To LIGHT_SUBMARINE
                     If light.isLit Then
                         g.FillEllipse(Brushes.Yellow, light.x, light.y, 12, 12)
                     End If
@@ -1175,7 +1175,7 @@ Public Class mainForm
 
         lightDialog.Dispose()
 
-        Initialize(1, True, sequenced, inland, international, basic, advanced)
+        Initialize(qtLights, True, sequenced, inland, international, basic, advanced)
     End Sub
 
     Private Sub QuizSoundsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizSoundsMenuItem.Click
@@ -1204,7 +1204,7 @@ Public Class mainForm
 
         soundDialog.Dispose()
 
-        Initialize(2, True, sequenced, inland, international)
+        Initialize(qtSounds, True, sequenced, inland, international)
     End Sub
 
     Private Sub QuizDayshapesMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizDayshapesMenuItem.Click
@@ -1231,7 +1231,7 @@ Public Class mainForm
 
         shapesDialog.Dispose()
 
-        Initialize(3, True, sequenced)
+        Initialize(qtDaymarks, True, sequenced)
     End Sub
 
     Private Sub QuizAllMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizAllMenuItem.Click
@@ -1258,7 +1258,7 @@ Public Class mainForm
 
         shapesDialog.Dispose()
 
-        Initialize(4, True, sequenced)
+        Initialize(qtAll, True, sequenced)
     End Sub
 
     Private Sub button_Previous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Previous.Click
@@ -1306,7 +1306,7 @@ Public Class mainForm
             l.ForeColor = Color.Red
 
             If My.Settings.errorBeep Then
-                MessageBeep(64)
+                MessageBeep(MB_ICONASTERISK)
             End If
             If My.Settings.errorMessage Then
                 MessageBox.Show("Incorrect!")
@@ -1343,7 +1343,7 @@ Public Class mainForm
         Dim qp As QuestionPartClass = QList(Qindex).CurrentQuestionPart
         Dim s As String = qp.SoundFileId
         Dim snd As SoundClass = soundHash(s)
-        Dim path As String = "sounds/" & snd.getWavFile()
+        Dim path As String = pathSounds & snd.getWavFile()
 
         DPRINT("Sound: " & s & "(" & path & ")")
 
@@ -1475,7 +1475,7 @@ Public Class mainForm
                 Dim light As LightClass = image.getLight(i)
 
                 Select Case light.type
-                    Case 4004, 4005, 4006, 4007, 4008, 4009, 4010, 4011
+                    Case LIGHT_YELLOW_120 To LIGHT_SUBMARINE
                         ' Only lights whose clockTick returns True get their 12×12 area repainted.
                         If light.clockTick Then
                             Dim irect As New Rectangle(light.x, light.y, 12, 12)
