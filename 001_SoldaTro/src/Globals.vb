@@ -83,12 +83,12 @@ Module Globals
     Private Const SND_FILENAME As Integer = &H20000
 
     Public Function PlayWav(ByVal fileFullPath As String) As Boolean
-        Dim erro As Integer = 0
+        Dim result As Integer = 0
         Try
-            erro = PlaySound(fileFullPath, 0, SND_FILENAME)
+            result = PlaySound(fileFullPath, 0, SND_FILENAME)
         Catch
         End Try
-        Return (erro <> 0)
+        Return (result <> 0)
     End Function
 
     Public Declare Function MessageBeep Lib "user32" (ByVal wType As Integer) As Integer

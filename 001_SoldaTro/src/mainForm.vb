@@ -207,7 +207,6 @@ Public Class mainForm
     End Sub
 
     Private Sub LoadAndVerifyData()
-        Dim value As String
         Dim line As String
         Dim fileCRC As Integer
         Dim parts(3) As String     ' temporary storage for each line
@@ -359,7 +358,7 @@ Public Class mainForm
             Dim qp As QuestionPartClass
             Dim qpCRC As Integer
             Dim num As Integer
-            Dim readme As Double
+            Dim randomizable As Double
 
             qpCRC = crc.InitCrc32(&HEDB88320, -1)
 
@@ -447,9 +446,9 @@ Public Class mainForm
                 If parts(QPrandomizable) <> "" Then
                     ' The randomizable value must lie in 0 to 4. Val stops at the first
                     ' non-numeric character, so "2b" reads as 2.
-                    readme = Val(parts(QPrandomizable))
+                    randomizable = Val(parts(QPrandomizable))
 
-                    If readme < 0 Or readme > 4 Then
+                    If randomizable < 0 Or randomizable > 4 Then
                         DPRINT("QP " & parts(QPid) & ": invalid randomizable " & parts(QPrandomizable))
                         MsgBox("Error: File qp.nd appears to be corrupt.")
                         End
@@ -574,7 +573,7 @@ Public Class mainForm
     End Function
 
     Private Sub LightsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnLightsMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
         Dim basic As Boolean
         Dim advanced As Boolean
         Dim inland As Boolean
@@ -595,9 +594,8 @@ Public Class mainForm
             Return
         End If
 
-        ' rbRandom's state is passed as Initialize's randomize argument. All values are read
-        ' before the dialog is disposed.
-        sequenced = lightDialog.rbRandom.Checked
+        ' All values are read before the dialog is disposed.
+        randomOrder = lightDialog.rbRandom.Checked
         basic = lightDialog.cbBasic.Checked
         advanced = lightDialog.cbAdvanced.Checked
         inland = lightDialog.cbInland.Checked
@@ -605,11 +603,11 @@ Public Class mainForm
 
         lightDialog.Dispose()
 
-        Initialize(qtLights, False, sequenced, inland, international, basic, advanced)
+        Initialize(qtLights, False, randomOrder, inland, international, basic, advanced)
     End Sub
 
     Private Sub SoundsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnSoundsMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
         Dim inland As Boolean
         Dim international As Boolean
 
@@ -628,17 +626,17 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = soundDialog.rbRandom.Checked
+        randomOrder = soundDialog.rbRandom.Checked
         inland = soundDialog.cbInland.Checked
         international = soundDialog.cbInternational.Checked
 
         soundDialog.Dispose()
 
-        Initialize(qtSounds, False, sequenced, inland, international)
+        Initialize(qtSounds, False, randomOrder, inland, international)
     End Sub
 
     Private Sub DayshapesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnDayshapesMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
 
         ' see if they are OK with ending what they are currently doing
         If AskIfEnding() = False Then
@@ -657,15 +655,15 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = shapesDialog.rbRandom.Checked
+        randomOrder = shapesDialog.rbRandom.Checked
 
         shapesDialog.Dispose()
 
-        Initialize(qtDaymarks, False, sequenced)
+        Initialize(qtDaymarks, False, randomOrder)
     End Sub
 
     Private Sub AllRulesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LearnAllMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
 
         ' see if they are OK with ending what they are currently doing
         If AskIfEnding() = False Then
@@ -684,11 +682,11 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = shapesDialog.rbRandom.Checked
+        randomOrder = shapesDialog.rbRandom.Checked
 
         shapesDialog.Dispose()
 
-        Initialize(qtAll, False, sequenced)
+        Initialize(qtAll, False, randomOrder)
     End Sub
 
     Private Sub cleanup()
@@ -1146,7 +1144,7 @@ Public Class mainForm
     End Sub
 
     Private Sub QuizLightsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizLightsMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
         Dim basic As Boolean
         Dim advanced As Boolean
         Dim inland As Boolean
@@ -1167,7 +1165,7 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = lightDialog.rbRandom.Checked
+        randomOrder = lightDialog.rbRandom.Checked
         basic = lightDialog.cbBasic.Checked
         advanced = lightDialog.cbAdvanced.Checked
         inland = lightDialog.cbInland.Checked
@@ -1175,11 +1173,11 @@ Public Class mainForm
 
         lightDialog.Dispose()
 
-        Initialize(qtLights, True, sequenced, inland, international, basic, advanced)
+        Initialize(qtLights, True, randomOrder, inland, international, basic, advanced)
     End Sub
 
     Private Sub QuizSoundsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizSoundsMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
         Dim inland As Boolean
         Dim international As Boolean
 
@@ -1198,17 +1196,17 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = soundDialog.rbRandom.Checked
+        randomOrder = soundDialog.rbRandom.Checked
         inland = soundDialog.cbInland.Checked
         international = soundDialog.cbInternational.Checked
 
         soundDialog.Dispose()
 
-        Initialize(qtSounds, True, sequenced, inland, international)
+        Initialize(qtSounds, True, randomOrder, inland, international)
     End Sub
 
     Private Sub QuizDayshapesMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizDayshapesMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
 
         ' see if they are OK with ending what they are currently doing
         If AskIfEnding() = False Then
@@ -1227,15 +1225,15 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = shapesDialog.rbRandom.Checked
+        randomOrder = shapesDialog.rbRandom.Checked
 
         shapesDialog.Dispose()
 
-        Initialize(qtDaymarks, True, sequenced)
+        Initialize(qtDaymarks, True, randomOrder)
     End Sub
 
     Private Sub QuizAllMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuizAllMenuItem.Click
-        Dim sequenced As Boolean
+        Dim randomOrder As Boolean
 
         ' see if they are OK with ending what they are currently doing
         If AskIfEnding() = False Then
@@ -1254,11 +1252,11 @@ Public Class mainForm
             Return
         End If
 
-        sequenced = shapesDialog.rbRandom.Checked
+        randomOrder = shapesDialog.rbRandom.Checked
 
         shapesDialog.Dispose()
 
-        Initialize(qtAll, True, sequenced)
+        Initialize(qtAll, True, randomOrder)
     End Sub
 
     Private Sub button_Previous_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_Previous.Click
@@ -1515,8 +1513,7 @@ Public Class mainForm
     Private Function ApplicationPath() As String
         ' This is the working directory, not the executable's folder. All the .nd files, bitmaps
         ' and sounds are opened relative to it too, so the program must start in its own folder.
-        Dim path As String = System.Environment.CurrentDirectory
-        Return path
+        Return System.Environment.CurrentDirectory
     End Function
 
     Private Sub DisplayHelp()
