@@ -91,20 +91,20 @@ Public Class QuestionClass
     Public Sub New(ByVal data As String)
         ' construct a question object from a string
         Dim x As Integer
-        Dim temp() As String
+        Dim fields() As String
         Dim i, j As Integer
 
         ' Because fields are split on every colon, neither help text can contain one.
-        temp = data.Split(New Char() {":"c})
+        fields = data.Split(New Char() {":"c})
 
         ' get our ID
-        nID = CInt(Val(temp(0)))
+        nID = CInt(Val(fields(Qid)))
 
         ' get our general question options
 
-        If temp(1) = "True" Then
+        If fields(Qinland) = "True" Then
             bInland = True
-        ElseIf temp(1) = "False" Then
+        ElseIf fields(Qinland) = "False" Then
             bInland = False
         Else
             ' A flag other than the exact text "True" or "False" is only logged, and the field
@@ -112,25 +112,25 @@ Public Class QuestionClass
             DPRINT("Error: invalid inland.  Qid = " & Str(nID))
         End If
 
-        If temp(2) = "True" Then
+        If fields(Qinternational) = "True" Then
             bInternational = True
-        ElseIf temp(2) = "False" Then
+        ElseIf fields(Qinternational) = "False" Then
             bInternational = False
         Else
             DPRINT("Error: invalid international.  Qid = " & Str(nID))
         End If
 
-        If temp(3) = "True" Then
+        If fields(Qbasic) = "True" Then
             bBasic = True
-        ElseIf temp(3) = "False" Then
+        ElseIf fields(Qbasic) = "False" Then
             bBasic = False
         Else
             DPRINT("Error: invalid basic.  Qid = " & Str(nID))
         End If
 
-        If temp(4) = "True" Then
+        If fields(Qadvanced) = "True" Then
             bAdvanced = True
-        ElseIf temp(4) = "False" Then
+        ElseIf fields(Qadvanced) = "False" Then
             bAdvanced = False
         Else
             DPRINT("Error: invalid advanced.  Qid = " & Str(nID))
@@ -138,14 +138,14 @@ Public Class QuestionClass
 
         ' The help fields come international first, then inland, which is the reverse of the order
         ' of the flags.
-        strInternationalHelp = temp(5)
-        strInlandHelp = temp(6)
+        strInternationalHelp = fields(QinternationalHelp)
+        strInlandHelp = fields(QinlandHelp)
 
         ' count up the number of parts for this question
         numberOfParts = 0
-        ' This leaves numberOfParts = temp.Length - 7. With no part fields the part array is
+        ' This leaves numberOfParts = fields.Length - 7. With no part fields the part array is
         ' empty, so CurrentQuestionPart and viewing_angle cannot be used.
-        For x = 7 To temp.Length - 1
+        For x = QnumQparts To fields.Length - 1
             numberOfParts += 1
         Next
 
@@ -155,9 +155,9 @@ Public Class QuestionClass
 
         ' create the question parts
         i = 0
-        For j = 7 To temp.Length - 1
+        For j = QnumQparts To fields.Length - 1
             ' Parts are looked up in qpHash by id and kept in the order they appear in the record.
-            part(i) = CType(qpHash(temp(j)), QuestionPartClass)
+            part(i) = CType(qpHash(fields(j)), QuestionPartClass)
             i += 1
         Next
 

@@ -97,37 +97,37 @@ Public Class QuestionPartClass
     ''' </summary>
     Public Sub New(ByVal data As String)
 
-        Dim temp() As String
+        Dim fields() As String
 
-        temp = data.Split(New Char() {":"c})
+        fields = data.Split(New Char() {":"c})
 
-        qid = temp(0)
-        qimage = temp(1)
-        qsound = temp(2)
-        qlearnCaption = temp(3)
-        qlearnText = temp(4)
-        qquizCaption = temp(5)
+        qid = fields(QPid)
+        qimage = fields(QPimage)
+        qsound = fields(QPsound)
+        qlearnCaption = fields(QPlearnCaption)
+        qlearnText = fields(QPlearnText)
+        qquizCaption = fields(QPquizCaption)
 
-        qquizChoices(0) = temp(6)
-        qquizChoices(1) = temp(7)
-        qquizChoices(2) = temp(8)
-        qquizChoices(3) = temp(9)
+        qquizChoices(0) = fields(QPquizA)
+        qquizChoices(1) = fields(QPquizB)
+        qquizChoices(2) = fields(QPquizC)
+        qquizChoices(3) = fields(QPquizD)
 
-        If temp(10) = "" Then
+        If fields(QPcorrect) = "" Then
             ' Marks a part with no correct choice. A guess then matches only if its text is
             ' exactly "-1".
             qcorrectChoice = CStr(-1)
         Else
             ' The correct choice number is 1-based and stored as the choice's text, so it still
             ' matches after shuffling. For example, "2" selects qquizChoices(1).
-            qcorrectChoice = qquizChoices(CInt(CDbl(temp(10)) - 1))
+            qcorrectChoice = qquizChoices(CInt(CDbl(fields(QPcorrect)) - 1))
         End If
 
-        If temp(11) = "" Then
+        If fields(QPrandomizable) = "" Then
             qrandomizable = 0
         Else
             ' Non-numeric text gives 0, which means no shuffle.
-            qrandomizable = CInt(Val(temp(11)))
+            qrandomizable = CInt(Val(fields(QPrandomizable)))
         End If
 
     End Sub

@@ -137,16 +137,16 @@ Public Class RuleForm
 
             ' Draw all the steady lights
             Select Case l.type
-                Case 4000
+                Case LIGHT_WHITE
                     graphic.FillEllipse(System.Drawing.Brushes.White, lightX, lightY, 12, 12)
                     Continue For
-                Case 4001
+                Case LIGHT_RED
                     graphic.FillEllipse(System.Drawing.Brushes.Red, lightX, lightY, 12, 12)
                     Continue For
-                Case 4002
+                Case LIGHT_GREEN
                     graphic.FillEllipse(System.Drawing.Brushes.Green, lightX, lightY, 12, 12)
                     Continue For
-                Case 4003
+                Case LIGHT_YELLOW
                     graphic.FillEllipse(System.Drawing.Brushes.Yellow, lightX, lightY, 12, 12)
                     Continue For
             End Select
@@ -154,14 +154,14 @@ Public Class RuleForm
             ' This list of flashing types must match the one in Timer1_Tick, or a light is drawn
             ' but never toggled, or toggled but never drawn.
             Select Case l.type
-                Case 4004   ' slow 2, OFF, ON, OFF, repeat
-                Case 4005   ' slow 2, ON, OFF, ON, repeat
-                Case 4006   ' quick 3, OFF, OFF, ON ON, ON, repeat
-                Case 4007   ' quick 3, ON, ON, OFF, OFF, OFF, repeat
-                Case 4008   ' slow 4, slow flash ON, ON, ON, OFF, OFF, OFF, repeat
-                Case 4009   ' quick 6, flash ON, OFF, ON, OFF, ON, ON, OFF, ON, OFF, ON, OFF, OFF, repeat
-                Case 4010   ' S-O-S
-                Case 4011   ' <UNKNOWN>
+                Case LIGHT_YELLOW_120    ' slow 2, OFF, ON, OFF, repeat
+                Case LIGHT_YELLOW_ALT1   ' slow 2, ON, OFF, ON, repeat
+                Case LIGHT_YELLOW_ALT2   ' quick 3, OFF, OFF, ON ON, ON, repeat
+                Case LIGHT_YELLOW_60     ' quick 3, ON, ON, OFF, OFF, OFF, repeat
+                Case LIGHT_YELLOW_60_A   ' slow 4, slow flash ON, ON, ON, OFF, OFF, OFF, repeat
+                Case LIGHT_YELLOW_60_B   ' quick 6, flash ON, OFF, ON, OFF, ON, ON, OFF, ON, OFF, ON, OFF, OFF, repeat
+                Case LIGHT_YELLOW_60_C   ' S-O-S
+                Case LIGHT_SUBMARINE     ' <UNKNOWN>
                 Case Else
                     Continue For
             End Select
@@ -189,14 +189,14 @@ Public Class RuleForm
                 Dim l As LightClass
                 l = ic.getLight(i)
                 Select Case l.type
-                    Case 4004   ' slow 2, OFF, ON, OFF, repeat
-                    Case 4005   ' slow 2, ON, OFF, ON, repeat
-                    Case 4006   ' quick 3, OFF, OFF, ON ON, ON, repeat
-                    Case 4007   ' quick 3, ON, ON, OFF, OFF, OFF, repeat
-                    Case 4008   ' slow 4, slow flash ON, ON, ON, OFF, OFF, OFF, repeat
-                    Case 4009   ' quick 6, flash ON, OFF, ON, OFF, ON, ON, OFF, ON, OFF, ON, OFF, OFF, repeat
-                    Case 4010   ' S-O-S
-                    Case 4011   ' <UNKNOWN>
+                    Case LIGHT_YELLOW_120    ' slow 2, OFF, ON, OFF, repeat
+                    Case LIGHT_YELLOW_ALT1   ' slow 2, ON, OFF, ON, repeat
+                    Case LIGHT_YELLOW_ALT2   ' quick 3, OFF, OFF, ON ON, ON, repeat
+                    Case LIGHT_YELLOW_60     ' quick 3, ON, ON, OFF, OFF, OFF, repeat
+                    Case LIGHT_YELLOW_60_A   ' slow 4, slow flash ON, ON, ON, OFF, OFF, OFF, repeat
+                    Case LIGHT_YELLOW_60_B   ' quick 6, flash ON, OFF, ON, OFF, ON, ON, OFF, ON, OFF, ON, OFF, OFF, repeat
+                    Case LIGHT_YELLOW_60_C   ' S-O-S
+                    Case LIGHT_SUBMARINE     ' <UNKNOWN>
                     Case Else
                         Continue For
                 End Select

@@ -12,8 +12,8 @@ Public Class ThumbnailClass
         thumbnail_picturebox = New PictureBox
         With thumbnail_picturebox
             .Parent = parentForm
-            .Width = 220
-            .Height = 120
+            .Width = thumbnail_x_size
+            .Height = thumbnail_y_size
             .Location = New Point(xpos, ypos)
             .Visible = True
             .BackColor = Color.White
@@ -33,9 +33,9 @@ Public Class ThumbnailClass
 
         ' Ids 10 to 1000 get the night colour and 2000 to 2100 get light blue. Every other id
         ' keeps white.
-        If (id >= 10) And (id <= 1000) Then
+        If (id >= LIGHT_MIN) And (id <= LIGHT_MAX) Then
             thumbnail_picturebox.BackColor = My.Settings.nightColor
-        ElseIf (id >= 2000) And (id <= 2100) Then
+        ElseIf (id >= DAYMARK_MIN) And (id <= DAYMARK_MAX) Then
             thumbnail_picturebox.BackColor = Color.LightBlue
         End If
 
@@ -62,7 +62,7 @@ Public Class ThumbnailClass
         Dim gfx As System.Drawing.Graphics = e.Graphics
 
         If thumbnail_bitmap IsNot Nothing Then
-            gfx.DrawImage(thumbnail_bitmap, 1, 1, 220, 120)
+            gfx.DrawImage(thumbnail_bitmap, 1, 1, thumbnail_x_size, thumbnail_y_size)
         End If
 
         '   draw "Inland" or "International" if options.displayRuleType is TRUE
@@ -91,17 +91,17 @@ Public Class ThumbnailClass
             y = light.y * 2 / 5
 
             Select Case light.type
-                Case 4000
+                Case LIGHT_WHITE
                     gfx.FillEllipse(Brushes.White, x, y, 5, 5)
-                Case 4001
+                Case LIGHT_RED
                     gfx.FillEllipse(Brushes.Red, x, y, 5, 5)
-                Case 4002
+                Case LIGHT_GREEN
                     gfx.FillEllipse(Brushes.Green, x, y, 5, 5)
-                Case 4003
+                Case LIGHT_YELLOW
                     gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)
                 ' Types 4004 to 4011 are drawn only while light.isLit(0) is true, and painting any of
                 ' them starts the main form's timer while Animate lights is set.
-                Case 4004 To 4011
+                Case LIGHT_YELLOW_120 To LIGHT_SUBMARINE
                     If light.isLit(0) Then
                         gfx.FillEllipse(Brushes.Yellow, x, y, 5, 5)
                     End If
@@ -125,7 +125,7 @@ Public Class ThumbnailClass
                 Dim light As LightClass
                 light = img.getLight(lightNum)
                 Select Case light.type
-                    Case 4004 To 4011
+                    Case LIGHT_YELLOW_120 To LIGHT_SUBMARINE
                     Case Else
                         Continue For
                 End Select

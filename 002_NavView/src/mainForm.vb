@@ -43,14 +43,14 @@ Public Class mainForm
         ' Typing "~debug" moves DebugIndex to 7, and only then does Enter turn on debug mode.
         ' Enter does not match a seventh character, because Mid returns an empty string there, so
         ' the index is reset to 1 below after each try.
-        If DebugIndex = Len("~debug") + 1 And e.KeyChar = ControlChars.Cr Then
+        If DebugIndex = Len(DebugString) + 1 And e.KeyChar = ControlChars.Cr Then
             DebugEnabled = True
             DPRINT("Enabling debug mode")
             DebugForm.Show()
         End If
         ' Any mismatch restarts at 1 without rechecking the key against the first character, so
         ' typing "~~debug" does not arm the sequence.
-        If e.KeyChar = Mid("~debug", DebugIndex, 1) Then
+        If e.KeyChar = Mid(DebugString, DebugIndex, 1) Then
             DebugIndex = DebugIndex + 1
             DPRINT("DebugIndex = " & Str(DebugIndex))
         Else
@@ -61,22 +61,22 @@ Public Class mainForm
 
     Private Sub reposition_thumbnails()
         Dim top, left, index As Integer
-        left = 10
-        top = 10
+        left = thumbnail_x_offset
+        top = thumbnail_y_offset
 
         index = Thumbs.Length
         For i = 0 To index - 1
             If Thumbs(i) IsNot Nothing Then
                 Thumbs(i).reposition(left, top)
             End If
-            left = left + 220 + 10
+            left = left + thumbnail_x_size + thumbnail_x_offset
             ' Thumbnails are 220 by 120 with a 10 pixel gap. A row wraps when the next one would
             ' pass the form Width, which includes the border. At Width 775 they sit at left 10,
             ' 240 and 470, then wrap because 700 + 220 > 775. This must match the layout in
             ' CreateThumbnails.
-            If (left + 220) > Width Then
-                left = 10
-                top = top + 120 + 10
+            If (left + thumbnail_x_size) > Width Then
+                left = thumbnail_x_offset
+                top = top + thumbnail_y_size + thumbnail_y_offset
             End If
         Next
     End Sub
@@ -84,8 +84,8 @@ Public Class mainForm
 
     Private Sub CreateThumbnails()
         Dim url As String
-        Dim top As Integer = 10
-        Dim left As Integer = 10
+        Dim top As Integer = thumbnail_y_offset
+        Dim left As Integer = thumbnail_x_offset
         Dim size As Integer = QList.Length
         Dim img As ImageClass
         Dim qpart As QuestionPartClass
@@ -105,7 +105,7 @@ Public Class mainForm
                     AndAlso imageHash.Contains(qpart.image) _
                     AndAlso img.getBitmap() <> "" Then
 
-                caption = "bitmaps/" & stringHash(img.getBitmap())
+                caption = pathImages & stringHash(img.getBitmap())
                 url = caption
             End If
 
@@ -116,13 +116,13 @@ Public Class mainForm
                                            url,
                                            left,
                                            top,
-                                           (QList(i).id >= 10) And (QList(i).id <= 1000),
+                                           (QList(i).id >= LIGHT_MIN) And (QList(i).id <= LIGHT_MAX),
                                            Str(i))
             ' Uses the same layout as reposition_thumbnails, so change both together.
-            left = left + 220 + 10
-            If (left + 220) > Width Then
-                left = 10
-                top = top + 120 + 10
+            left = left + thumbnail_x_size + thumbnail_x_offset
+            If (left + thumbnail_x_size) > Width Then
+                left = thumbnail_x_offset
+                top = top + thumbnail_y_size + thumbnail_y_offset
             End If
         Next
     End Sub
@@ -150,8 +150,8 @@ Public Class mainForm
             ' Only ids 10 to 1000 and 2000 to 2100 are used. A question qualifies when either of
             ' its flags equals the requested value. With (True, True), that means any question
             ' marked inland or international.
-            If (((q.id >= 10) And (q.id <= 1000)) Or
-                ((q.id >= 2000) And (q.id <= 2100))) Then
+            If (((q.id >= LIGHT_MIN) And (q.id <= LIGHT_MAX)) Or
+                ((q.id >= DAYMARK_MIN) And (q.id <= DAYMARK_MAX))) Then
                 If ((q.inland = inland) Or
                     (q.international = international)) Then
 
@@ -260,7 +260,7 @@ Public Class mainForm
         ' Keeps the text after the first colon. Without a colon, IndexOf gives -1 and the whole
         ' line is compared. A mismatch only warns, and loading continues.
         data = data.Substring(data.IndexOf(":") + 1)
-        If data <> "nav3.0" Then
+        If data <> version Then
             DPRINT("FILE " & file & " shows " & data & " but should be nav3.0")
             MsgBox("WARNING: Old data files have been detected.  NavView may not run properly.  Please re-install SoldaTro to ensure the proper data files are being used.")
         End If
@@ -305,20 +305,20 @@ Public Class mainForm
         Dim question As QuestionClass
 
         ' Load the strings file and store all the values into a dictionary
-        If (System.IO.File.Exists("strings.nd")) Then
+        If (System.IO.File.Exists(fdStrings)) Then
             ' Relative file names resolve against the current directory, as ApplicationPath does,
             ' so the program must start with its data folder as the working directory. The files
             ' must load in this order: strings, images, crc, qp, questions. Each later file looks
             ' up keys from the earlier ones.
-            infile = New System.IO.StreamReader("strings.nd")
+            infile = New System.IO.StreamReader(fdStrings)
             start = crc.InitCrc32(-306674912, -1)
             row = infile.ReadLine()
-            VerifyFileVersion(row, "strings.nd")
-            ' The running CRC is seeded with the literal "nav3.0", not with the header actually
+            VerifyFileVersion(row, fdStrings)
+            ' The running CRC is seeded with version ("nav3.0"), not with the header actually
             ' read. A file with a different header therefore gets a warning but must still have
             ' been checksummed as if its header said nav3.0. The same applies to the other data
             ' files.
-            start = crc.AddCrc32("nav3.0", start)
+            start = crc.AddCrc32(version, start)
 
             ' Read every line of the file and split it out per the template
             Do While infile.Peek() <> -1
@@ -328,7 +328,7 @@ Public Class mainForm
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
-                    VerifyCRC(start, splitrow(1), "strings.nd")
+                    VerifyCRC(start, splitrow(1), fdStrings)
                     infile.Close()
                     Exit Do
                 End If
@@ -349,12 +349,12 @@ Public Class mainForm
         End If
 
         ' Load the images file and put it into a dictionary
-        If (System.IO.File.Exists("images.nd")) Then
-            file = New System.IO.StreamReader("images.nd")
+        If (System.IO.File.Exists(fdImages)) Then
+            file = New System.IO.StreamReader(fdImages)
             filecrc = crc.InitCrc32(-306674912, -1)
             row = file.ReadLine()
-            VerifyFileVersion(row, "images.nd")
-            filecrc = crc.AddCrc32("nav3.0", filecrc)
+            VerifyFileVersion(row, fdImages)
+            filecrc = crc.AddCrc32(version, filecrc)
 
             ' Read every line of the file and split it out per the template
             Do While file.Peek() <> -1
@@ -364,7 +364,7 @@ Public Class mainForm
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
-                    VerifyCRC(filecrc, splitrow(1), "images.nd")
+                    VerifyCRC(filecrc, splitrow(1), fdImages)
                     file.Close()
                     Exit Do
                 End If
@@ -381,11 +381,11 @@ Public Class mainForm
         End If
 
         ' load the crc file to verify all the images files
-        If (System.IO.File.Exists("crc.nd")) Then
-            cfile = New System.IO.StreamReader("crc.nd")
+        If (System.IO.File.Exists(fdCRC)) Then
+            cfile = New System.IO.StreamReader(fdCRC)
             contentscrc = crc.InitCrc32(-306674912, -1)
             row = cfile.ReadLine()
-            VerifyFileVersion(row, "crc.nd")
+            VerifyFileVersion(row, fdCRC)
 
             ' Read every line of the file and split it out per the template
             Do While cfile.Peek() <> -1
@@ -397,7 +397,7 @@ Public Class mainForm
                 ' Verify this bitmap's crc
                 If splitrow(0) = "I" Then
                     img = imageHash.Item(splitrow(1))
-                    bmpname = "bitmaps/" & stringHash(img.getBitmap())
+                    bmpname = pathImages & stringHash(img.getBitmap())
                     bmpcrc = crc.calculateFileCRC(bmpname)
                     VerifyCRC(bmpcrc, splitrow(2), bmpname)
                 ElseIf splitrow(0) = "S" Then
@@ -414,12 +414,12 @@ Public Class mainForm
         End If
 
         ' Now digest all of the bits of information for our questions
-        If (System.IO.File.Exists("qp.nd")) Then
-            qpfile = New System.IO.StreamReader("qp.nd")
+        If (System.IO.File.Exists(fdQP)) Then
+            qpfile = New System.IO.StreamReader(fdQP)
             contentscrc = crc.InitCrc32(-306674912, -1)
             row = qpfile.ReadLine()
-            VerifyFileVersion(row, "qp.nd")
-            contentscrc = crc.AddCrc32("nav3.0", contentscrc)
+            VerifyFileVersion(row, fdQP)
+            contentscrc = crc.AddCrc32(version, contentscrc)
 
             ' Read every line of the file and split it out per the template
             Do While qpfile.Peek() <> -1
@@ -428,7 +428,7 @@ Public Class mainForm
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
-                    VerifyCRC(contentscrc, splitrow(1), "qp.nd")
+                    VerifyCRC(contentscrc, splitrow(1), fdQP)
                     qpfile.Close()
                     Exit Do
                 End If
@@ -437,68 +437,68 @@ Public Class mainForm
 
                 ' Verify our images, sounds, and strings.  (Some are allowed to be empty
                 ' in certain situations).
-                If ((splitrow(1) <> "") And imageHash(splitrow(1)) Is Nothing) Then
-                    DPRINT("QP " & splitrow(0) & ": invalid image " & splitrow(1))
+                If ((splitrow(QPimage) <> "") And imageHash(splitrow(QPimage)) Is Nothing) Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid image " & splitrow(QPimage))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(2) <> "") And soundHash(splitrow(2) = "")) Then
-                    DPRINT("QP " & splitrow(0) & ": invalid sound " & splitrow(2))
+                If ((splitrow(QPsound) <> "") And soundHash(splitrow(QPsound) = "")) Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid sound " & splitrow(QPsound))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If stringHash(splitrow(3)) = "" Then
-                    DPRINT("QP " & splitrow(0) & ": invalid learn caption " & splitrow(3))
+                If stringHash(splitrow(QPlearnCaption)) = "" Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid learn caption " & splitrow(QPlearnCaption))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If stringHash(splitrow(4)) = "" Then
-                    DPRINT("QP " & splitrow(0) & ": invalid learn text " & splitrow(4))
+                If stringHash(splitrow(QPlearnText)) = "" Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid learn text " & splitrow(QPlearnText))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(5) <> "") And stringHash(splitrow(5)) = "") Then
-                    DPRINT("QP " & splitrow(0) & ": invalid quiz caption " & splitrow(5))
-                    MsgBox("Error: File qp.nd appears to be corrupt.")
-                    End
-                End If
-
-                If ((splitrow(6) <> "") And stringHash(splitrow(6)) = "") Then
-                    DPRINT("QP " & splitrow(0) & ": invalid quiz choice A " & splitrow(6))
-                    MsgBox("Error: File qp.nd appears to be corrupt.")
-                    End
-                End If
-                If ((splitrow(7) <> "") And stringHash(splitrow(7)) = "") Then
-                    DPRINT("QP " & splitrow(0) & ": invalid quiz choice B " & splitrow(7))
+                If ((splitrow(QPquizCaption) <> "") And stringHash(splitrow(QPquizCaption)) = "") Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid quiz caption " & splitrow(QPquizCaption))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
-                If ((splitrow(8) <> "") And stringHash(splitrow(8)) = "") Then
-                    DPRINT("QP " & splitrow(0) & ": invalid quiz choice C " & splitrow(8))
+                If ((splitrow(QPquizA) <> "") And stringHash(splitrow(QPquizA)) = "") Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid quiz choice A " & splitrow(QPquizA))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(9) <> "") And stringHash(splitrow(9)) = "") Then
-                    DPRINT("QP " & splitrow(0) & ": invalid quiz choice D " & splitrow(9))
+                If ((splitrow(QPquizB) <> "") And stringHash(splitrow(QPquizB)) = "") Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid quiz choice B " & splitrow(QPquizB))
+                    MsgBox("Error: File qp.nd appears to be corrupt.")
+                    End
+                End If
+
+                If ((splitrow(QPquizC) <> "") And stringHash(splitrow(QPquizC)) = "") Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid quiz choice C " & splitrow(QPquizC))
+                    MsgBox("Error: File qp.nd appears to be corrupt.")
+                    End
+                End If
+                If ((splitrow(QPquizD) <> "") And stringHash(splitrow(QPquizD)) = "") Then
+                    DPRINT("QP " & splitrow(QPid) & ": invalid quiz choice D " & splitrow(QPquizD))
                     MsgBox("Error: File qp.nd appears to be corrupt.")
                     End
                 End If
 
                 ' Val returns 0 for text that is not a number. A non-numeric correct answer
                 ' therefore fails the 1 to 4 check, while a non-numeric randomizable passes as 0.
-                If (splitrow(10) <> "") Then
-                    correct = Val(splitrow(10))
+                If (splitrow(QPcorrect) <> "") Then
+                    correct = Val(splitrow(QPcorrect))
                     If ((correct < 1) Or (correct > 4)) Then
-                        DPRINT("QP " & splitrow(0) & ": invalid correct value " & splitrow(10))
+                        DPRINT("QP " & splitrow(QPid) & ": invalid correct value " & splitrow(QPcorrect))
                         MsgBox("Error: File qp.nd appears to be corrupt.")
                         End
                     End If
                 End If
-                If (splitrow(11) <> "") Then
-                    randomizable = Val(splitrow(11))
+                If (splitrow(QPrandomizable) <> "") Then
+                    randomizable = Val(splitrow(QPrandomizable))
                     If ((randomizable < 0) Or (randomizable > 4)) Then
-                        DPRINT("QP " & splitrow(0) & ": invalid randomizable " & splitrow(11))
+                        DPRINT("QP " & splitrow(QPid) & ": invalid randomizable " & splitrow(QPrandomizable))
                         MsgBox("Error: File qp.nd appears to be corrupt.")
                         End
                     End If
@@ -506,7 +506,7 @@ Public Class mainForm
 
                 ' Create a new object with the specified information
                 qp = New QuestionPartClass(row)
-                qpHash.Add(splitrow(0), qp)
+                qpHash.Add(splitrow(QPid), qp)
                 contentscrc = crc.AddCrc32(row, contentscrc)
             Loop
         Else
@@ -515,12 +515,12 @@ Public Class mainForm
         End If
 
         ' Now digest all of the bits of information for our questions
-        If (System.IO.File.Exists("questions.nd")) Then
-            qfile = New System.IO.StreamReader("questions.nd")
+        If (System.IO.File.Exists(fdQuestions)) Then
+            qfile = New System.IO.StreamReader(fdQuestions)
             contentscrc = crc.InitCrc32(-306674912, -1)
             row = qfile.ReadLine()
-            VerifyFileVersion(row, "questions.nd")
-            contentscrc = crc.AddCrc32("nav3.0", contentscrc)
+            VerifyFileVersion(row, fdQuestions)
+            contentscrc = crc.AddCrc32(version, contentscrc)
 
             ' Read every line of the file and split it out per the template
             Do While qfile.Peek() <> -1
@@ -529,7 +529,7 @@ Public Class mainForm
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
-                    VerifyCRC(contentscrc, splitrow(1), "questions.nd")
+                    VerifyCRC(contentscrc, splitrow(1), fdQuestions)
                     qfile.Close()
                     Exit Do
                 End If
@@ -538,35 +538,35 @@ Public Class mainForm
 
                 ' Flags must be exactly "True" or "False". The comparison is case-sensitive, so
                 ' "true" ends the process.
-                If ((splitrow(1) = "True") = False) And ((splitrow(1) = "False") = False) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid inland " & splitrow(1))
+                If ((splitrow(Qinland) = "True") = False) And ((splitrow(Qinland) = "False") = False) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid inland " & splitrow(Qinland))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(2) = "True") = False) And ((splitrow(2) = "False") = False) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid international " & splitrow(2))
+                If ((splitrow(Qinternational) = "True") = False) And ((splitrow(Qinternational) = "False") = False) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid international " & splitrow(Qinternational))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(3) = "True") = False) And ((splitrow(3) = "False") = False) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid basic " & splitrow(3))
+                If ((splitrow(Qbasic) = "True") = False) And ((splitrow(Qbasic) = "False") = False) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid basic " & splitrow(Qbasic))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(4) = "True") = False) And ((splitrow(4) = "False") = False) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid advanced " & splitrow(4))
+                If ((splitrow(Qadvanced) = "True") = False) And ((splitrow(Qadvanced) = "False") = False) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid advanced " & splitrow(Qadvanced))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
 
                 ' An inland question needs field 6, and an international one needs field 5.
-                If ((splitrow(1) = "True") And (splitrow(6) = "")) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid inland help " & splitrow(6))
+                If ((splitrow(Qinland) = "True") And (splitrow(QinlandHelp) = "")) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid inland help " & splitrow(QinlandHelp))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
-                If ((splitrow(2) = "True") And (splitrow(5) = "")) Then
-                    DPRINT("Question " & splitrow(0) & ": invalid international help " & splitrow(5))
+                If ((splitrow(Qinternational) = "True") And (splitrow(QinternationalHelp) = "")) Then
+                    DPRINT("Question " & splitrow(Qid) & ": invalid international help " & splitrow(QinternationalHelp))
                     MsgBox("Error: File questions.nd appears to be corrupt.")
                     End
                 End If
@@ -574,9 +574,9 @@ Public Class mainForm
                 ' Every field from index 7 on must name a question part already read from qp.nd,
                 ' which is why qp.nd is loaded first. An empty trailing field also fails this
                 ' check.
-                For index = 7 To splitrow.Length - 1
+                For index = QnumQparts To splitrow.Length - 1
                     If qpHash.Contains(splitrow(index)) = False Then
-                        DPRINT("Question " & splitrow(0) & ": invalid qid " & splitrow(index))
+                        DPRINT("Question " & splitrow(Qid) & ": invalid qid " & splitrow(index))
                         MsgBox("Error: File questions.nd appears to be corrupt.")
                         End
                     End If
@@ -584,7 +584,7 @@ Public Class mainForm
 
                 ' Create a new object with the specified information
                 question = New QuestionClass(row)
-                questionHash.Add(splitrow(0), question)
+                questionHash.Add(splitrow(Qid), question)
                 contentscrc = crc.AddCrc32(row, contentscrc)
             Loop
         Else
