@@ -102,13 +102,13 @@ Module Globals
     Private Const SND_FILENAME As Int32 = &H20000
 
     Public Function PlayWav(ByVal fileFullPath As String) As Boolean
-        Dim bRetValue As Int32 = 0 'Store function's return value.
+        Dim result As Int32 = 0 'Store function's return value.
         Try 'Make the function call.
-            bRetValue = PlaySound(fileFullPath, 0, SND_FILENAME)
+            result = PlaySound(fileFullPath, 0, SND_FILENAME)
         Catch
         End Try
 
-        Return (bRetValue <> 0)
+        Return (result <> 0)
     End Function
 
     Private Function NormalizeName(ByVal strName As String) As String

@@ -11,7 +11,6 @@ Public Class RuleForm
         Dim newHeight As Integer, formFrameSize As Integer
         rule_index = id
         Dim thisQP As QuestionPartClass = QList(rule_index).CurrentQuestionPart()
-        Dim ic As ImageClass = imageHash.item(thisQP.image)
         formFrameSize = Me.Height - Me.ClientRectangle.Height
         ' Keep this layout in step with RuleForm_Paint: the text starts five pixels below the
         ' picture box and each line takes the font height plus one pixel.
@@ -40,7 +39,6 @@ Public Class RuleForm
         ' Draw the text
         Dim graphic As System.Drawing.Graphics
         Dim thisQP As QuestionPartClass = QList(rule_index).CurrentQuestionPart()
-        Dim ic As ImageClass = imageHash.item(thisQP.image)
         graphic = e.Graphics
         Dim y As Integer
         y = PictureBox1.Location.Y + PictureBox1.Height + 5  ' bottom of the picture box, plus a five pixel margin before the text
@@ -66,14 +64,11 @@ Public Class RuleForm
     End Sub
 
     Private Sub RuleForm_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
-        Dim framewindowX As Integer, framewindowY As Integer
-        Dim pictureboxX As Integer, pictureboxY As Integer
-        Dim currentPicboxposX As Integer, currentPicboxposY As Integer
+        Dim framewindowX As Integer
+        Dim pictureboxX As Integer
+        Dim currentPicboxposY As Integer
         framewindowX = Me.ClientSize.Width
-        framewindowY = ClientSize.Height
         pictureboxX = PictureBox1.ClientSize.Width
-        pictureboxY = PictureBox1.ClientSize.Height
-        currentPicboxposX = PictureBox1.Location.X
         currentPicboxposY = PictureBox1.Location.Y
         ' Only the horizontal position changes; the picture box is centred in the client width and
         ' keeps its Y.
@@ -250,7 +245,7 @@ Public Class RuleForm
             HelpForm.AcroPDF1.setCurrentPage(Int(lhelp))
         Catch ex As Exception
             DPRINT("exception: " & ex.Message() & " (" & ex.ToString & ")")
-            MsgBox("You must have the Adobe Acrobat Reader installed in order to view the Navigation Rules.  See http://get.adobe.com/reader/ to download it.", , Nothing)
+            MsgBox("You must have the Adobe Acrobat Reader installed in order to view the Navigation Rules.  See http://get.adobe.com/reader/ to download it.")
         End Try
     End Sub
 
@@ -263,7 +258,7 @@ Public Class RuleForm
             HelpForm.AcroPDF1.setCurrentPage(3)
         Catch ex As Exception
             DPRINT("exception: " & ex.Message() & " (" & ex.ToString & ")")
-            MsgBox("You must have the Adobe Acrobat Reader installed in order to view the Navigation Rules.  See http://get.adobe.com/reader/ to download it.", , Nothing)
+            MsgBox("You must have the Adobe Acrobat Reader installed in order to view the Navigation Rules.  See http://get.adobe.com/reader/ to download it.")
         End Try
     End Sub
 
@@ -276,33 +271,33 @@ Public Class RuleForm
     End Sub
 
     Private Sub CheckForUpdateToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
-        Dim ret As Boolean = False
+        Dim updateAvailable As Boolean = False
         Dim url As String = ""
         Dim major As Integer, minor As Integer, build As Integer
         ' The download below blocks the UI thread. The item stays disabled until the result is
         ' shown, so a second check cannot be started meanwhile.
         CheckForUpdateToolStripMenuItem.Enabled = False
         ' Do a very simple, stupid text file check
-        Dim mystrings() As String, outstring As String, lines() As String
+        Dim lines() As String, line As String, bits() As String
         Try
             Dim objWC As New System.Net.WebClient()
             Dim result As String = objWC.DownloadString("http://www.vendor-site.example/3.0/version.txt")
             ' version.txt holds key=value lines split on line feeds, for example "major=2",
             ' "minor=1", "build=0", "url=...". Unknown keys are ignored, and a missing key leaves
             ' its value at 0.
-            mystrings = result.Split(vbLf)
-            For Each outstring In mystrings
-                lines = outstring.Split("=")
-                Select Case lines(0)
+            lines = result.Split(vbLf)
+            For Each line In lines
+                bits = line.Split("=")
+                Select Case bits(0)
                     Case "major"
-                        major = Int(lines(1))
+                        major = Int(bits(1))
                     Case "minor"
-                        minor = Int(lines(1))
+                        minor = Int(bits(1))
                     Case "build"
-                        build = Int(lines(1))
+                        build = Int(bits(1))
                     Case "url"
                         ' Only the text between the first and second "=" is kept as the URL.
-                        url = lines(1)
+                        url = bits(1)
                 End Select
             Next
         Catch ex As Exception
@@ -311,10 +306,10 @@ Public Class RuleForm
         ' If the download fails, all three numbers stay 0, no comparison succeeds, and the user is
         ' told they have the latest version. Example: 2.1.0 on the server is newer than 2.0.5
         ' because the majors are equal and minor 1 > 0.
-        If major > My.Application.Info.Version.Major Then ret = True
-        If major = My.Application.Info.Version.Major And minor > My.Application.Info.Version.Minor Then ret = True
-        If major = My.Application.Info.Version.Major And minor = My.Application.Info.Version.Minor And build > My.Application.Info.Version.Build Then ret = True
-        If ret Then
+        If major > My.Application.Info.Version.Major Then updateAvailable = True
+        If major = My.Application.Info.Version.Major And minor > My.Application.Info.Version.Minor Then updateAvailable = True
+        If major = My.Application.Info.Version.Major And minor = My.Application.Info.Version.Minor And build > My.Application.Info.Version.Build Then updateAvailable = True
+        If updateAvailable Then
             If MsgBox("A new version of SoldaTro is available!  Would you like to learn more about it?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Dim updateUri As Uri = Nothing
                 ' Only an absolute http or https URL is handed to Process.Start. Any other text

@@ -60,12 +60,11 @@ Public Class mainForm
 
 
     Private Sub reposition_thumbnails()
-        Dim top, left, index As Integer
+        Dim top, left As Integer
         left = thumbnail_x_offset
         top = thumbnail_y_offset
 
-        index = Thumbs.Length
-        For i = 0 To index - 1
+        For i = 0 To Thumbs.Length - 1
             If Thumbs(i) IsNot Nothing Then
                 Thumbs(i).reposition(left, top)
             End If
@@ -89,7 +88,6 @@ Public Class mainForm
         Dim size As Integer = QList.Length
         Dim img As ImageClass
         Dim qpart As QuestionPartClass
-        Dim caption As String
 
         ' ReDim Thumbs(size) makes size + 1 slots, and the last slot stays Nothing. That is why
         ' every loop over Thumbs tests for Nothing.
@@ -98,15 +96,13 @@ Public Class mainForm
             qpart = QList(i).CurrentQuestionPart
             img = imageHash.Item(qpart.image)
 
-            Dim istemp As Boolean = False
             url = Nothing
 
             If qpart.image <> "" _
                     AndAlso imageHash.Contains(qpart.image) _
                     AndAlso img.getBitmap() <> "" Then
 
-                caption = pathImages & stringHash(img.getBitmap())
-                url = caption
+                url = pathImages & stringHash(img.getBitmap())
             End If
 
             ' The id test passes True for ids 10 to 1000 and False for 2000 to 2100. Str(i) adds a
@@ -286,7 +282,7 @@ Public Class mainForm
         Dim row As String
         Dim filecrc As Integer
         Dim infile As System.IO.StreamReader
-        Dim start As Integer
+        Dim stringscrc As Integer
 
         Dim file As System.IO.StreamReader
         Dim img As ImageClass
@@ -311,24 +307,24 @@ Public Class mainForm
             ' must load in this order: strings, images, crc, qp, questions. Each later file looks
             ' up keys from the earlier ones.
             infile = New System.IO.StreamReader(fdStrings)
-            start = crc.InitCrc32(-306674912, -1)
+            stringscrc = crc.InitCrc32(-306674912, -1)
             row = infile.ReadLine()
             VerifyFileVersion(row, fdStrings)
             ' The running CRC is seeded with version ("nav3.0"), not with the header actually
             ' read. A file with a different header therefore gets a warning but must still have
             ' been checksummed as if its header said nav3.0. The same applies to the other data
             ' files.
-            start = crc.AddCrc32(version, start)
+            stringscrc = crc.AddCrc32(version, stringscrc)
 
             ' Read every line of the file and split it out per the template
             Do While infile.Peek() <> -1
                 Threading.Thread.Sleep(0)
                 row = infile.ReadLine()
-                splitrow = CType(row.Split(CType(":", Char())), String())
+                splitrow = row.Split(CType(":", Char()))
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
-                    VerifyCRC(start, splitrow(1), fdStrings)
+                    VerifyCRC(stringscrc, splitrow(1), fdStrings)
                     infile.Close()
                     Exit Do
                 End If
@@ -337,7 +333,7 @@ Public Class mainForm
                 ' is never part of the sum. Each row needs at least one colon. Without one,
                 ' splitrow(1) throws, and that exception ends all loading in the catch of
                 ' mainForm_Load.
-                start = crc.AddCrc32(row, start)
+                stringscrc = crc.AddCrc32(row, stringscrc)
 
                 ' Put the value into the hash
                 stringHash.Add(splitrow(0), splitrow(1))
@@ -360,7 +356,7 @@ Public Class mainForm
             Do While file.Peek() <> -1
                 Threading.Thread.Sleep(0)
                 row = file.ReadLine()
-                splitrow = CType(row.Split(CType(":", Char())), String())
+                splitrow = row.Split(CType(":", Char()))
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
@@ -390,7 +386,7 @@ Public Class mainForm
             ' Read every line of the file and split it out per the template
             Do While cfile.Peek() <> -1
                 row = cfile.ReadLine()
-                splitrow = CType(row.Split(CType(":", Char())), String())
+                splitrow = row.Split(CType(":", Char()))
 
                 DPRINT("crc.nd : " & row)
 
@@ -424,7 +420,7 @@ Public Class mainForm
             ' Read every line of the file and split it out per the template
             Do While qpfile.Peek() <> -1
                 row = qpfile.ReadLine()
-                splitrow = CType(row.Split(CType(":", Char())), String())
+                splitrow = row.Split(CType(":", Char()))
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
@@ -525,7 +521,7 @@ Public Class mainForm
             ' Read every line of the file and split it out per the template
             Do While qfile.Peek() <> -1
                 row = qfile.ReadLine()
-                splitrow = CType(row.Split(CType(":", Char())), String())
+                splitrow = row.Split(CType(":", Char()))
 
                 ' The final line on the file should be the CRC check
                 If splitrow(0) = "ck" Then
@@ -642,8 +638,7 @@ Public Class mainForm
 
     Private Function ApplicationPath() As String
         ' This is the working directory, not necessarily the folder of the executable.
-        Dim apppath As String = System.Environment.CurrentDirectory
-        Return apppath
+        Return System.Environment.CurrentDirectory
     End Function
 
     Private Sub DisplayHelp()
@@ -700,7 +695,7 @@ Public Class mainForm
                         url = bits(1)
                 End Select
             Next
-        Catch ex2 As Exception
+        Catch ex As Exception
             MsgBox("Unable to check for an update.  Please try again later.")
             CheckForUpdateToolStripMenuItem.Enabled = True
             Return
@@ -750,7 +745,7 @@ Public Class mainForm
         ' on this path.
         If DisplayRules Then
             If MsgBox("Are you sure you want to quit?",
-                      CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle)) = MsgBoxResult.Yes Then
+                      MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 End
             End If
         Else
